@@ -124,17 +124,17 @@ Public Class AnalogGeneric
 
             ReadConfig.BackColor() = Color.Yellow
             'create CMD header
-            SendCMD.command.Header() = Form1.ComPortConfig.CMD_Header
+            SendCMD.command.Header = Form1.ComPortConfig.CMD_Header
             'command 10
-            SendCMD.command.Type() = Form1.ComPortConfig.CMD_AnalogGeneric
-            SendCMD.command.Length() = 0
+            SendCMD.command.Type = Form1.ComPortConfig.CMD_AnalogGeneric
+            SendCMD.command.Length = 0
             'this function starts at next available location in CMD.Data
             SendCMD.n = 0
             'is a read command
-            SendCMD.command.RW() = Asc("R")
+            SendCMD.command.RW = Asc("R")
             SendCMD.n += 1
             'create checksum without checksum ;-)
-            SendCMD.command.CRC() = 0
+            SendCMD.command.CRC = 0
             SendCMD.command = Form1.ComPortConfig.SendCommand(SendCMD.command)
 
         Catch ex As Exception
@@ -452,14 +452,14 @@ Public Class AnalogGeneric
             ReDim SendCMD.Flag(8)
 
             'create CMD header
-            SendCMD.command.Header() = Form1.ComPortConfig.CMD_Header
+            SendCMD.command.Header = Form1.ComPortConfig.CMD_Header
             'command 10
-            SendCMD.command.Type() = Form1.ComPortConfig.CMD_AnalogGeneric
+            SendCMD.command.Type = Form1.ComPortConfig.CMD_AnalogGeneric
             '14. Format of command:
             'Length (1 Byte)
-            SendCMD.command.Length() = 40
+            SendCMD.command.Length = 40
             'Command Version (1 Byte)
-            SendCMD.command.RW() = Asc("W")
+            SendCMD.command.RW = Asc("W")
             'Everything below here is the SetConfig Data, up to 500 bytes.
             ' Byte 0-3 (4 bytes): Configuration Fingerprint (MUST BE UNIQUE per configuration type).
             'Byte 4-5: Configuration Version (16bit). (see below, one version per type)
@@ -597,7 +597,7 @@ Public Class AnalogGeneric
                 SendCMD.n += _form1.ComPortConfig.SetString(SendCMD.command, TextBox.Text, 8, SendCMD.n)
             End If
             'create checksum without checksum ;-)
-            SendCMD.command.CRC() = 0
+            SendCMD.command.CRC = 0
 
             'Command Data (@ N-Bytes)
             SendCMD.command = Form1.ComPortConfig.SendCommand(SendCMD.command)

@@ -200,7 +200,7 @@ Public Class General_Settings_c
             result.command.Type = Form1.ComPortConfig.CMD_GeneralSettings
             result.command.Length = 0
             result.n = 0
-            result.command.RW = CInt(COMPortConfig_c.CMD_RW_e.READ_REQ)
+            result.command.RW = CInt(Form1.ComPortConfig.CMD_Read)
             result.n += 1
             result.command.CRC = 0
             result.command = Form1.ComPortConfig.SendCommand(result.command)
@@ -591,7 +591,7 @@ Public Class General_Settings_c
             ReDim result.flag(8)
             result.command.Header = Form1.ComPortConfig.CMD_Header
             result.command.Type = Form1.ComPortConfig.CMD_GeneralSettings
-            result.command.RW = CInt(COMPortConfig_c.CMD_RW_e.WRITE_REQ)
+            result.command.RW = CInt(Form1.ComPortConfig.CMD_Write)
             ' From here on, result.n is both the write offset into Data and the running length.
             ' Each field lands where the previous one ended, so reordering or resizing a field
             ' shifts every later one.
@@ -668,15 +668,15 @@ Public Class General_Settings_c
 
                 'IXDETIX1
                 _form1.IXDETIXLogger.TextDriverID.Text = SHASalt.Text
-                _form1.IXDETIXLogger.TextLoggerID.Text = _form1.RS232_1.NortalStartChar.Text
-                _form1.IXDETIXLogger.TextTestplan.Text = _form1.RS232_1.NortalEndChar.Text
+                _form1.IXDETIXLogger.TextLoggerID.Text = _form1.RS232_1.BridetixStartChar.Text
+                _form1.IXDETIXLogger.TextTestplan.Text = _form1.RS232_1.BridetixEndChar.Text
                 _form1.IXDETIXLogger.Write_IXDETIX_1Settings()
             Else
                 ' Without Overwrite, the fixed text "*****" goes out as the driver ID instead of
                 ' SHASalt.
                 _form1.IXDETIXLogger.TextDriverID.Text = "*****"
-                _form1.IXDETIXLogger.TextLoggerID.Text = _form1.RS232_1.NortalStartChar.Text
-                _form1.IXDETIXLogger.TextTestplan.Text = _form1.RS232_1.NortalEndChar.Text
+                _form1.IXDETIXLogger.TextLoggerID.Text = _form1.RS232_1.BridetixStartChar.Text
+                _form1.IXDETIXLogger.TextTestplan.Text = _form1.RS232_1.BridetixEndChar.Text
                 _form1.IXDETIXLogger.Write_IXDETIX_1Settings()
             End If
 

@@ -43,7 +43,7 @@ Public Class IP_Endpoint
             ret.command.Type = Form1.ComPortConfig.CMD_IPendpoint
             ret.command.Length = 0
             ret.n = 0
-            ret.command.RW = AqCtrlCOMMON.eRW.Read
+            ret.command.RW = Form1.ComPortConfig.CMD_Read
             ret.n += 1
             ret.command.CRC = 0
             ret.command = Form1.ComPortConfig.SendCommand(ret.command)
@@ -174,7 +174,7 @@ Public Class IP_Endpoint
             ret.command.Header = Form1.ComPortConfig.CMD_Header
             ret.command.Type = Form1.ComPortConfig.CMD_IPendpoint
             ret.command.Length = 44
-            ret.command.RW = AqCtrlCOMMON.eRW.Write
+            ret.command.RW = Form1.ComPortConfig.CMD_Write
 
             ret.n = 0
 

@@ -8,12 +8,16 @@ Public Class RS232_2
     Dim PC_found As Byte 'from UserInput
     Dim GPSFix As Byte 'from UserInput
     Dim GPSCon As Byte 'from UserInput
+    ' The block type and id of this port; the (1st) RS232 page sets its own.
+    Protected SettingsType As UInt16
+    Protected BlockId As UInt16 = Form1.CONFBLOCK_RS232_2
 
     Public Sub New(ByVal form1 As Form1)
         ' This call is required by the designer.
         InitializeComponent()
         ' Diese Form in der Komponont GUI collector speichern
         _form1 = form1
+        SettingsType = form1.ComPortConfig.CMD_SU3settings
     End Sub
 
     ''' <summary>
@@ -50,7 +54,7 @@ Public Class RS232_2
 
             ReadConfig.BackColor = System.Drawing.Color.Yellow
             SentCMDArray.command.Header = Form1.ComPortConfig.CMD_Header
-            SentCMDArray.command.Type = Form1.ComPortConfig.CMD_SU3settings
+            SentCMDArray.command.Type = SettingsType
             SentCMDArray.command.Length = 0
             SentCMDArray.n = 0
             ' 82 is ASCII 'R', a read request with no payload.
@@ -234,14 +238,14 @@ Public Class RS232_2
 
 
             SentCMDArray.command.Header = Form1.ComPortConfig.CMD_Header
-            SentCMDArray.command.Type = Form1.ComPortConfig.CMD_SU3settings
+            SentCMDArray.command.Type = SettingsType
             SentCMDArray.command.Length = 40
             ' 87 is ASCII 'W', a write request.
             SentCMDArray.command.RW = 87
             SentCMDArray.n = 0
             SentCMDArray.n += _form1.ComPortConfig.SetFingerPrint(SentCMDArray.command)
             SentCMDArray.n += _form1.ComPortConfig.SetVersion(SentCMDArray.command, 1)
-            SentCMDArray.n += _form1.ComPortConfig.SetInt16(SentCMDArray.command, &H100C, SentCMDArray.n)
+            SentCMDArray.n += _form1.ComPortConfig.SetInt16(SentCMDArray.command, BlockId, SentCMDArray.n)
             'BaudRate
             value = ComboBaud.Text.Replace(".", "")
             value = value.Replace(".", "")

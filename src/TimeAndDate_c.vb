@@ -123,7 +123,7 @@ Public Class TimeAndDate_c
         index += _form1.ComPortConfig.SetFingerPrint(cmd)
 
         index += _form1.ComPortConfig.SetVersion(cmd, 2)
-        index += _form1.ComPortConfig.SetInt16(cmd, COMPortConfig_c.DSPVarMap_e.CONFIG_TimeSntpSelectOffs, index)
+        index += _form1.ComPortConfig.SetInt16(cmd, Form1.CONFBLOCK_TIMEDATE, index)
 
         cmd.Data(index) = CByte(SNTP_OnOff.Checked)
 

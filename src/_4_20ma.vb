@@ -57,7 +57,7 @@ Public Class _4_20ma
         ReDim CMD.Data(1)
         CMD.Header = Form1.ComPortConfig.CMD_Header
         CMD.Type = Form1.ComPortConfig.CMD_MA20values
-        CMD.RW = COMPortConfig_c.bCMDRW_e.Read
+        CMD.RW = Form1.ComPortConfig.CMD_Read
         CMD.Length = 1
         CMD.Data(0) = Form1.ComPortConfig.CMD_Read
         CMD.CRC = 0
@@ -187,7 +187,7 @@ Public Class _4_20ma
             ret.command.Type = Form1.ComPortConfig.CMD_MA20settings
             ret.command.Length = 0
             ret.n = 0
-            ret.command.RW = COMPortConfig_c.bCMDRW_e.Read
+            ret.command.RW = Form1.ComPortConfig.CMD_Read
             ret.n += 1
             ret.command.CRC = 0
             ret.command = Form1.ComPortConfig.SendCommand(ret.command)
@@ -364,7 +364,7 @@ Public Class _4_20ma
             ret.command.Header = Form1.ComPortConfig.CMD_Header
             ret.command.Type = Form1.ComPortConfig.CMD_MA20settings
             ret.command.Length = 22 * 2
-            ret.command.RW = COMPortConfig_c.bCMDRW_e.Write
+            ret.command.RW = Form1.ComPortConfig.CMD_Write
             ret.n = 0
             ret.n += _form1.ComPortConfig.SetFingerPrint(ret.command)
             ret.n += _form1.ComPortConfig.SetVersion(ret.command, 1)
