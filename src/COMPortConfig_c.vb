@@ -225,6 +225,7 @@ Public Class COMPortConfig_c
 
             If (SerialCOMPort.IsOpen) Then
                 openFinished = True
+                Label2.Text = "."
                 _form1.Note.Text = ""
                 ' These sleeps block the UI thread for about 4 s. Replies read meanwhile are
                 ' queued by BeginInvoke and are only parsed after this method returns.
@@ -249,7 +250,6 @@ Public Class COMPortConfig_c
             End If
             SerialPort.BackColor = Color.LightGreen
             _form1.COMLabel.BackColor = Color.LightGreen
-            Label2.Text = "."
         End If
     End Sub
 

@@ -253,9 +253,9 @@ Public Class General_Settings_c
                 ' added at 717 has the key "DRARERIA Logger", so it is the second removal that clears
                 ' it.
                 res = _form1.TreeView.Nodes.Find("IXDETIX R117 Logger", True)
-                If res.Length = 1 Then _form1.TreeView.Nodes.Remove(res(0))
+                If res.Length = 1 Then res(0).Remove()
                 res = _form1.TreeView.Nodes.Find("DRARERIA Logger", True)
-                If res.Length = 1 Then _form1.TreeView.Nodes.Remove(res(0))
+                If res.Length = 1 Then res(0).Remove()
 
                 Select Case dummyID
                     Case GlobalFct_40_IXDETIX_Log
@@ -279,7 +279,7 @@ Public Class General_Settings_c
                         Try
                             TreeView1.Visible = False     'Disable the general setting to be change easy
                             res = _form1.TreeView.Nodes.Find("Digital I/O", True)
-                            If res.Length = 1 Then _form1.TreeView.Nodes.Remove(res(0))
+                            If res.Length = 1 Then res(0).Remove()
                         Catch ex As Exception
 
                         End Try
@@ -376,21 +376,21 @@ Public Class General_Settings_c
                                 ' node is absent, the throw lands in the empty Catch and every
                                 ' removal after it in this block is skipped, so the order decides
                                 ' which entries go.
-                                _form1.TreeView.Nodes.Remove(resfind2(0))
+                                resfind2(0).Remove()
                                 resfind2 = _form1.TreeView.Nodes.Find("WiFi Settings", True)
-                                _form1.TreeView.Nodes.Remove(resfind2(0))
+                                resfind2(0).Remove()
                                 resfind2 = _form1.TreeView.Nodes.Find("Peripherals", True)
-                                _form1.TreeView.Nodes.Remove(resfind2(0))
+                                resfind2(0).Remove()
                                 resfind2 = _form1.TreeView.Nodes.Find("Interfaces", True)
-                                _form1.TreeView.Nodes.Remove(resfind2(0))
+                                resfind2(0).Remove()
                                 resfind2 = _form1.TreeView.Nodes.Find("Data Storage", True)
-                                _form1.TreeView.Nodes.Remove(resfind2(0))
+                                resfind2(0).Remove()
                                 resfind2 = _form1.TreeView.Nodes.Find("Data Processing", True)
-                                _form1.TreeView.Nodes.Remove(resfind2(0))
+                                resfind2(0).Remove()
                                 resfind2 = _form1.TreeView.Nodes.Find("Firmware Update", True)
-                                _form1.TreeView.Nodes.Remove(resfind2(0))
+                                resfind2(0).Remove()
                                 resfind2 = _form1.TreeView.Nodes.Find("File Management", True)
-                                _form1.TreeView.Nodes.Remove(resfind2(0))
+                                resfind2(0).Remove()
                             End If
                         Catch ex As Exception
 
@@ -408,17 +408,17 @@ Public Class General_Settings_c
                                 Dim resfind2() As TreeNode = _form1.TreeView.Nodes.Find("WiFi Settings", True)
                                 ' These removals are chained the same way: the first missing node
                                 ' ends the sequence.
-                                _form1.TreeView.Nodes.Remove(resfind2(0))
+                                resfind2(0).Remove()
                                 resfind2 = _form1.TreeView.Nodes.Find("Peripherals", True)
-                                _form1.TreeView.Nodes.Remove(resfind2(0))
+                                resfind2(0).Remove()
                                 resfind2 = _form1.TreeView.Nodes.Find("System Log", True)
-                                _form1.TreeView.Nodes.Remove(resfind2(0))
+                                resfind2(0).Remove()
                                 resfind2 = _form1.TreeView.Nodes.Find("TimeAndDate", True)
-                                _form1.TreeView.Nodes.Remove(resfind2(0))
+                                resfind2(0).Remove()
                                 resfind2 = _form1.TreeView.Nodes.Find("Data Storage", True)
-                                _form1.TreeView.Nodes.Remove(resfind2(0))
+                                resfind2(0).Remove()
                                 resfind2 = _form1.TreeView.Nodes.Find("Data Processing", True)
-                                _form1.TreeView.Nodes.Remove(resfind2(0))
+                                resfind2(0).Remove()
                             End If
                         Catch ex As Exception
 
@@ -434,17 +434,17 @@ Public Class General_Settings_c
                                 _form1.GeneralSetting.TreeView1.Visible = False
                                 'remove the not necessaries tree content
                                 Dim resfind2() As TreeNode = _form1.TreeView.Nodes.Find("WiFi Settings", True)
-                                _form1.TreeView.Nodes.Remove(resfind2(0))
+                                resfind2(0).Remove()
                                 resfind2 = _form1.TreeView.Nodes.Find("Peripherals", True)
-                                _form1.TreeView.Nodes.Remove(resfind2(0))
+                                resfind2(0).Remove()
                                 resfind2 = _form1.TreeView.Nodes.Find("System Log", True)
-                                _form1.TreeView.Nodes.Remove(resfind2(0))
+                                resfind2(0).Remove()
                                 resfind2 = _form1.TreeView.Nodes.Find("TimeAndDate", True)
-                                _form1.TreeView.Nodes.Remove(resfind2(0))
+                                resfind2(0).Remove()
                                 resfind2 = _form1.TreeView.Nodes.Find("Data Storage", True)
-                                _form1.TreeView.Nodes.Remove(resfind2(0))
+                                resfind2(0).Remove()
                                 resfind2 = _form1.TreeView.Nodes.Find("Data Processing", True)
-                                _form1.TreeView.Nodes.Remove(resfind2(0))
+                                resfind2(0).Remove()
                             End If
                         Catch ex As Exception
 
@@ -461,9 +461,9 @@ Public Class General_Settings_c
                             resfind = _form1.TreeView.Nodes.Find("IXDETIX R117 Logger", True) 'Search if "IXDETIX R117" is already in
                             ' If no node has this key, the throw also skips removing "File
                             ' Management".
-                            _form1.TreeView.Nodes.Remove(resfind(0))
+                            resfind(0).Remove()
                             resfind = _form1.TreeView.Nodes.Find("File Management", True)
-                            _form1.TreeView.Nodes.Remove(resfind(0))
+                            resfind(0).Remove()
 
                         Catch ex As Exception
 

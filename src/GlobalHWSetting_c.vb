@@ -332,7 +332,7 @@ Public Class GlobalHWSetting_c
             result = _form1.TreeView.Nodes.Find(entry, True)
             ' A node is removed only when exactly one node has the key.
             If result.Length = 1 Then
-                _form1.TreeView.Nodes.Remove(result(0))
+                result(0).Remove()
             End If
         End If
     End Sub

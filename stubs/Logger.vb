@@ -36,7 +36,7 @@ Namespace Global.Stubs
 
         Private Sub LoadBlocks()
             Blocks.Clear()
-            Dim file As String = Path.Combine(Path.GetDirectoryName(GetType(Logger).Assembly.Location), "logger_blocks.xml")
+            Dim file As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "logger_blocks.xml")
             For Each el In XDocument.Load(file).Root.Elements()
                 If el.Attribute("Type") Is Nothing Then Continue For
                 Dim hex As String = el.Attribute("Data").Value

@@ -1,0 +1,88 @@
+Imports System.Threading
+Imports Tallavo._0___Companion
+
+''' <summary>
+''' Starts the program as a user does (My.MyApplication.Main, Form1 as the main form) on its own
+''' UI thread, and drives its window from the tests.
+''' </summary>
+Public Class App
+    Implements IDisposable
+
+    Public Form As Form1
+
+    Public Sub New()
+        Start()
+    End Sub
+
+    Public Sub Start()
+        Form = Nothing
+        Dim uiThread As New Thread(Sub() Global.Tallavo._0___Companion.My.MyApplication.Main(New String() {}))
+        uiThread.SetApartmentState(ApartmentState.STA)
+        uiThread.IsBackground = True
+        uiThread.Start()
+        WaitUntil(Function() Application.OpenForms.OfType(Of Form1).Any(Function(f) f.IsHandleCreated AndAlso f.ComPortConfig IsNot Nothing), 30)
+        Form = Application.OpenForms.OfType(Of Form1).First()
+        WaitUntil(Function() Ui(Function() Form.TreeView.SelectedNode IsNot Nothing), 30)
+    End Sub
+
+    ''' <summary>Runs f on the program's UI thread.</summary>
+    Public Function Ui(Of T)(f As Func(Of T)) As T
+        Return CType(Form.Invoke(f), T)
+    End Function
+
+    Public Sub Ui(a As Action)
+        Form.Invoke(a)
+    End Sub
+
+    ''' <summary>Queues a click or other long action (the pages sleep on the UI thread).</summary>
+    Public Sub Post(a As Action)
+        Form.BeginInvoke(a)
+    End Sub
+
+    Public Shared Sub WaitUntil(cond As Func(Of Boolean), seconds As Integer)
+        Dim deadline As Date = Date.Now.AddSeconds(seconds)
+        Dim last As Exception = Nothing
+        Do
+            Try
+                If cond() Then Return
+            Catch ex As Exception
+                last = ex
+            End Try
+            If Date.Now > deadline Then Throw New TimeoutException("condition not met in " & seconds & " s", last)
+            Thread.Sleep(100)
+        Loop
+    End Sub
+
+    Public Sub WaitUi(cond As Func(Of Boolean), Optional seconds As Integer = 20)
+        WaitUntil(Function() Ui(cond), seconds)
+    End Sub
+
+    ''' <summary>Chooses a tree node by its text, as a click on it does.</summary>
+    Public Sub SelectPage(text As String)
+        Ui(Sub() Form.TreeView.SelectedNode = AllNodes(Form.TreeView.Nodes).First(Function(n) n.Text = text))
+    End Sub
+
+    Public Shared Function AllNodes(nodes As TreeNodeCollection) As IEnumerable(Of TreeNode)
+        Return nodes.Cast(Of TreeNode)().SelectMany(Function(n) {n}.Concat(AllNodes(n.Nodes)))
+    End Function
+
+    ''' <summary>Opens the port from the COM-Port page and waits for the firmware version.</summary>
+    Public Sub OpenPort()
+        If Ui(Function() Form.ComPortConfig.SerialCOMPort.IsOpen) Then Return
+        Ui(Sub() Form.ComPortConfig.SerialPort.Text = "3")
+        Post(Sub() Form.ComPortConfig.OpenBT1.PerformClick())
+        WaitUi(Function() Form.ComPortConfig.SerialCOMPort.IsOpen AndAlso Form.ComPortConfig.SerialPort.BackColor = Drawing.Color.LightGreen AndAlso Form.Simple_Commands.FWVersionRead.Text <> ".", 30)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Try
+            Ui(Sub() Form.Close())
+        Catch ex As Exception
+        End Try
+    End Sub
+End Class
+
+<CollectionDefinition("App")>
+Public Class AppCollection
+    Implements ICollectionFixture(Of App)
+End Class
