@@ -470,131 +470,133 @@ Public Class COMPortConfig_c
         SyncLock SyncObj
             Try
 
-                ' Only the oldest chunk is parsed per call. At the 20 ms tick that is at most 50
-                ' chunks a second; later chunks wait in inbuffer.
-                tbuffer = inbuffer(0)
-                Bufflength = tbuffer.Length
+                ' Every waiting chunk is parsed, oldest first, so a reply is dispatched in the tick
+                ' after it arrives even when a DoEvents loop gives only one tick per wait.
+                Do While inbuffer.Count > 0
+                    tbuffer = inbuffer(0)
+                    Bufflength = tbuffer.Length
 
-                For READI = 0 To Bufflength - 1
-                    byteval = tbuffer(READI)
+                    For READI = 0 To Bufflength - 1
+                        byteval = tbuffer(READI)
 
-                    ' Frames arrive as AA 55, type high, type low, length high, length low, data,
-                    ' CRC high, CRC low. Replies carry no RW byte, so the length counts data bytes
-                    ' only. HeaderL is the state that waits for the 55 after AA.
-                    Select Case state
-                        Case state_e.Idle
+                        ' Frames arrive as AA 55, type high, type low, length high, length low, data,
+                        ' CRC high, CRC low. Replies carry no RW byte, so the length counts data bytes
+                        ' only. HeaderL is the state that waits for the 55 after AA.
+                        Select Case state
+                            Case state_e.Idle
 
-                            ' Any byte other than AA while idle is dropped, so parsing
-                            ' resynchronises on the next header after noise or a rejected frame.
-                            If (byteval = &HAA) Then
-                                state = state_e.HeaderL
-                                CMD.Status = bCMDStatus_e.InProgress
-                                ' Example: AA then 55 gives &HAA00 + &H55 = &HAA55, the same value
-                                ' as CMD_Header.
-                                CMD.Header = byteval * 256
-                            Else
-                                state = state_e.Idle
-                                CMD.Status = bCMDStatus_e.Failure
-                            End If
-
-                        Case state_e.HeaderL
-
-                            If (byteval = &H55) Then
-                                state = state_e.TypeH
-                                CMD.Header = CMD.Header + byteval
-                            Else
-                                state = state_e.Idle
-                                CMD.Status = bCMDStatus_e.Failure
-                            End If
-
-                        Case state_e.TypeH
-
-                            Lstate = state_e.TypeH
-                            state = state_e.TypeL
-                            CMD.Type = byteval * 256
-
-
-                        Case state_e.TypeL
-
-                            state = state_e.LengthH
-                            CMD.Type = CMD.Type + byteval
-
-
-                        Case state_e.LengthH
-
-                            state = state_e.LengthL
-                            CMD.Length = byteval * 256
-
-
-                        Case state_e.LengthL
-
-                            CMD.Length = CMD.Length + byteval
-                            BytesReceived = 0
-                            ' Lengths above 1600 are rejected. The Fail state then swallows one
-                            ' more byte and returns to Idle, where bytes are discarded until the
-                            ' next AA.
-                            If (CMD.Length > 1600) Then
-                                state = state_e.Fail
-                            Else
-
-
-                                ' ReDim without Preserve gives each frame a new array, so commands
-                                ' already copied into rCMDList keep their own data. The upper
-                                ' bound is Length, so Length 10 allocates 11 bytes.
-                                ReDim CMD.Data(CMD.Length)
-                                If (CMD.Length > 0) Then
-                                    state = state_e.Data
+                                ' Any byte other than AA while idle is dropped, so parsing
+                                ' resynchronises on the next header after noise or a rejected frame.
+                                If (byteval = &HAA) Then
+                                    state = state_e.HeaderL
+                                    CMD.Status = bCMDStatus_e.InProgress
+                                    ' Example: AA then 55 gives &HAA00 + &H55 = &HAA55, the same value
+                                    ' as CMD_Header.
+                                    CMD.Header = byteval * 256
                                 Else
-                                    ' Zero-length frames go straight to the CRC bytes.
-                                    state = state_e.CRCH
+                                    state = state_e.Idle
+                                    CMD.Status = bCMDStatus_e.Failure
                                 End If
 
-                            End If
-                        Case state_e.Data
+                            Case state_e.HeaderL
 
-                            If (CMD.Type = &H3001) Then
-                                If (byteval = &HAA) Or (byteval = &H55) Then
-                                    byteval = byteval
+                                If (byteval = &H55) Then
+                                    state = state_e.TypeH
+                                    CMD.Header = CMD.Header + byteval
+                                Else
+                                    state = state_e.Idle
+                                    CMD.Status = bCMDStatus_e.Failure
                                 End If
-                            End If
-                            ' Data
-                            CMD.Data(BytesReceived) = byteval
-                            BytesReceived = BytesReceived + 1
-                            If BytesReceived = CMD.Length Then
-                                state = state_e.CRCH
+
+                            Case state_e.TypeH
+
+                                Lstate = state_e.TypeH
+                                state = state_e.TypeL
+                                CMD.Type = byteval * 256
+
+
+                            Case state_e.TypeL
+
+                                state = state_e.LengthH
+                                CMD.Type = CMD.Type + byteval
+
+
+                            Case state_e.LengthH
+
+                                state = state_e.LengthL
+                                CMD.Length = byteval * 256
+
+
+                            Case state_e.LengthL
+
+                                CMD.Length = CMD.Length + byteval
                                 BytesReceived = 0
-                            End If
+                                ' Lengths above 1600 are rejected. The Fail state then swallows one
+                                ' more byte and returns to Idle, where bytes are discarded until the
+                                ' next AA.
+                                If (CMD.Length > 1600) Then
+                                    state = state_e.Fail
+                                Else
 
-                        Case state_e.CRCH
-                            state = state_e.CRCL
-                            CMD.CRC = byteval * 256
 
-                        Case state_e.CRCL
-                            Lstate = state_e.CRCL
-                            state = state_e.Idle
-                            CMD.CRC = CMD.CRC + byteval
-                            ' Status becomes Valid as soon as both CRC bytes are in; the received
-                            ' CRC is only stored on the command.
-                            CMD.Status = bCMDStatus_e.Valid
-                            rCMDList.Add(CMD)
-                            If (CMD.Type = CMD_AviConfSysLog) Then
+                                    ' ReDim without Preserve gives each frame a new array, so commands
+                                    ' already copied into rCMDList keep their own data. The upper
+                                    ' bound is Length, so Length 10 allocates 11 bytes.
+                                    ReDim CMD.Data(CMD.Length)
+                                    If (CMD.Length > 0) Then
+                                        state = state_e.Data
+                                    Else
+                                        ' Zero-length frames go straight to the CRC bytes.
+                                        state = state_e.CRCH
+                                    End If
 
-                                state = state
-                            End If
+                                End If
+                            Case state_e.Data
 
-                        Case state_e.Fail
-                            state = state_e.Idle
+                                If (CMD.Type = &H3001) Then
+                                    If (byteval = &HAA) Or (byteval = &H55) Then
+                                        byteval = byteval
+                                    End If
+                                End If
+                                ' Data
+                                CMD.Data(BytesReceived) = byteval
+                                BytesReceived = BytesReceived + 1
+                                If BytesReceived = CMD.Length Then
+                                    state = state_e.CRCH
+                                    BytesReceived = 0
+                                End If
 
-                            Try
+                            Case state_e.CRCH
+                                state = state_e.CRCL
+                                CMD.CRC = byteval * 256
 
-                            Catch ex As Exception
+                            Case state_e.CRCL
+                                Lstate = state_e.CRCL
+                                state = state_e.Idle
+                                CMD.CRC = CMD.CRC + byteval
+                                ' Status becomes Valid as soon as both CRC bytes are in; the received
+                                ' CRC is only stored on the command.
+                                CMD.Status = bCMDStatus_e.Valid
+                                rCMDList.Add(CMD)
+                                If (CMD.Type = CMD_AviConfSysLog) Then
 
-                            End Try
-                    End Select
+                                    state = state
+                                End If
 
-                Next
-                i = i + 1
-                inbuffer.Remove(tbuffer)
+                            Case state_e.Fail
+                                state = state_e.Idle
+
+                                Try
+
+                                Catch ex As Exception
+
+                                End Try
+                        End Select
+
+                    Next
+                    i = i + 1
+                    inbuffer.Remove(tbuffer)
+                Loop
             Catch ex As Exception
 
             End Try

@@ -52,9 +52,9 @@ Partial Class RS232_1_c
         '
         'CMDText
         '
-        Me.CMDText.Location = New System.Drawing.Point(84, 18)
+        Me.CMDText.Location = New System.Drawing.Point(94, 18)
         Me.CMDText.Name = "CMDText"
-        Me.CMDText.Size = New System.Drawing.Size(75, 20)
+        Me.CMDText.Size = New System.Drawing.Size(65, 20)
         '
         'LabelBridetixStartChar
         '
@@ -65,9 +65,9 @@ Partial Class RS232_1_c
         '
         'BridetixStartChar
         '
-        Me.BridetixStartChar.Location = New System.Drawing.Point(84, 66)
+        Me.BridetixStartChar.Location = New System.Drawing.Point(94, 66)
         Me.BridetixStartChar.Name = "BridetixStartChar"
-        Me.BridetixStartChar.Size = New System.Drawing.Size(75, 20)
+        Me.BridetixStartChar.Size = New System.Drawing.Size(65, 20)
         '
         'LabelBridetixEndChar
         '
@@ -78,9 +78,9 @@ Partial Class RS232_1_c
         '
         'BridetixEndChar
         '
-        Me.BridetixEndChar.Location = New System.Drawing.Point(84, 90)
+        Me.BridetixEndChar.Location = New System.Drawing.Point(94, 90)
         Me.BridetixEndChar.Name = "BridetixEndChar"
-        Me.BridetixEndChar.Size = New System.Drawing.Size(75, 20)
+        Me.BridetixEndChar.Size = New System.Drawing.Size(65, 20)
         '
         'LabelCMDtime
         '
@@ -91,9 +91,9 @@ Partial Class RS232_1_c
         '
         'CMDtime
         '
-        Me.CMDtime.Location = New System.Drawing.Point(84, 114)
+        Me.CMDtime.Location = New System.Drawing.Point(94, 114)
         Me.CMDtime.Name = "CMDtime"
-        Me.CMDtime.Size = New System.Drawing.Size(75, 20)
+        Me.CMDtime.Size = New System.Drawing.Size(65, 20)
         '
         'LabelFirstCMDTime
         '
@@ -104,21 +104,21 @@ Partial Class RS232_1_c
         '
         'FirstCMDTime
         '
-        Me.FirstCMDTime.Location = New System.Drawing.Point(84, 138)
+        Me.FirstCMDTime.Location = New System.Drawing.Point(94, 138)
         Me.FirstCMDTime.Name = "FirstCMDTime"
-        Me.FirstCMDTime.Size = New System.Drawing.Size(75, 20)
+        Me.FirstCMDTime.Size = New System.Drawing.Size(65, 20)
         '
         'CMDTextCR
         '
         Me.CMDTextCR.AutoSize = True
-        Me.CMDTextCR.Location = New System.Drawing.Point(84, 42)
+        Me.CMDTextCR.Location = New System.Drawing.Point(94, 42)
         Me.CMDTextCR.Name = "CMDTextCR"
         Me.CMDTextCR.Text = "CR"
         '
         'CMDTextLF
         '
         Me.CMDTextLF.AutoSize = True
-        Me.CMDTextLF.Location = New System.Drawing.Point(124, 42)
+        Me.CMDTextLF.Location = New System.Drawing.Point(130, 42)
         Me.CMDTextLF.Name = "CMDTextLF"
         Me.CMDTextLF.Text = "LF"
         '

@@ -72,6 +72,18 @@ Public Class App
         Ui(Sub() Form.ComPortConfig.SerialPort.Text = "3")
         Post(Sub() Form.ComPortConfig.OpenBT1.PerformClick())
         WaitUi(Function() Form.ComPortConfig.SerialCOMPort.IsOpen AndAlso Form.ComPortConfig.SerialPort.BackColor = Drawing.Color.LightGreen AndAlso Form.Simple_Commands.FWVersionRead.Text <> ".", 30)
+        ' Open ends with the Global HW answer, which takes the Digital I/O page out of the tree.
+        WaitUi(Function() Not AllNodes(Form.TreeView.Nodes).Any(Function(n) n.Text = "Digital I/O") AndAlso Form.ComPortConfig.inbuffer.Count = 0)
+    End Sub
+
+    ''' <summary>Types a path into the open file dialog and presses its Save or Open button.</summary>
+    Public Sub AnswerFileDialog(file As String)
+        WaitUntil(Function() Application.OpenForms.Count > 1, 20)
+        Ui(Sub()
+               Dim dialog As Form = Application.OpenForms.Cast(Of Form)().First(Function(f) f IsNot Form)
+               dialog.Controls.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+               CType(dialog.AcceptButton, Button).PerformClick()
+           End Sub)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

@@ -76,4 +76,18 @@ Public Class InterfacePagesTests
         App.SelectPage("COM-Port")
         Assert.False(App.Ui(Function() App.Form.IMUSettings.TimerReadIMU.Enabled))
     End Sub
+
+    <Fact>
+    Public Sub DeviceControlBackupHoldsTheRS232AndImuBlocks()
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "backup_" & Guid.NewGuid().ToString("N") & ".xml")
+        App.SelectPage("Device Control")
+        App.Post(Sub() App.Form.DeviceControl.Button1.PerformClick())
+        App.AnswerFileDialog(file)
+        App.WaitUi(Function() App.Form.DeviceControl.Button1.BackColor = Drawing.Color.Green, 60)
+        Dim blocks = XDocument.Load(file).Root.Elements().ToDictionary(Function(e) e.Name.LocalName)
+        Assert.Equal(CStr(&H2104), blocks("RS232_1").Attribute("Type").Value)
+        Assert.Equal("40", blocks("RS232_1").Attribute("Length").Value)
+        Assert.Equal(CStr(&H2106), blocks("IMU").Attribute("Type").Value)
+        Assert.Equal("10", blocks("IMU").Attribute("Length").Value)
+    End Sub
 End Class

@@ -36,8 +36,7 @@ Public Class MainWindowTests
         App.OpenPort()
         Assert.Equal("2.95", App.Ui(Function() App.Form.Simple_Commands.FWVersionRead.Text))
         App.WaitUi(Function() App.Form.GeneralSetting.FWVersionRead.Text = "2.95")
-        ' The Global HW answer takes out the pages the device lacks: Digital I/O always.
-        App.WaitUi(Function() Not App.AllNodes(App.Form.TreeView.Nodes).Any(Function(n) n.Text = "Digital I/O"))
+        ' The Global HW answer has taken out the pages the device lacks: Digital I/O always.
         Dim pages As List(Of String) = App.Ui(Function() App.AllNodes(App.Form.TreeView.Nodes).Select(Function(n) n.Text).ToList())
         Assert.Contains("IMU Settings", pages)
         Assert.Contains("(1st) RS232 / RS485", pages)
