@@ -69,6 +69,7 @@ Public Class App
     ''' <summary>Opens the port from the COM-Port page and waits for the firmware version.</summary>
     Public Sub OpenPort()
         If Ui(Function() Form.ComPortConfig.SerialCOMPort.IsOpen) Then Return
+        SelectPage("COM-Port")
         Ui(Sub() Form.ComPortConfig.SerialPort.Text = "3")
         Post(Sub() Form.ComPortConfig.OpenBT1.PerformClick())
         WaitUi(Function() Form.ComPortConfig.SerialCOMPort.IsOpen AndAlso Form.ComPortConfig.SerialPort.BackColor = Drawing.Color.LightGreen AndAlso Form.Simple_Commands.FWVersionRead.Text <> ".", 30)
@@ -84,6 +85,17 @@ Public Class App
                dialog.Controls.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
                CType(dialog.AcceptButton, Button).PerformClick()
            End Sub)
+    End Sub
+
+    ''' <summary>Clicks a Label (the main window's COM and clear labels), as a mouse click does.</summary>
+    Public Sub ClickLabel(label As Label)
+        Ui(Sub() GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(label, {EventArgs.Empty}))
+    End Sub
+
+    ''' <summary>Presses the button of that text in the message box the program shows.</summary>
+    Public Sub AnswerMessageBox(button As String)
+        WaitUntil(Function() Application.OpenForms.Count > 1, 20)
+        Ui(Sub() Application.OpenForms.Cast(Of Form)().First(Function(f) f IsNot Form).Controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = button).PerformClick())
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
