@@ -6,7 +6,6 @@ Imports Tallavo._0___Companion
 ''' UI thread, and drives its window from the tests.
 ''' </summary>
 Public Class App
-    Implements IDisposable
 
     Public Form As Form1
 
@@ -96,13 +95,6 @@ Public Class App
     Public Sub AnswerMessageBox(button As String)
         WaitUntil(Function() Application.OpenForms.Count > 1, 20)
         Ui(Sub() Application.OpenForms.Cast(Of Form)().First(Function(f) f IsNot Form).Controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = button).PerformClick())
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Try
-            Ui(Sub() Form.Close())
-        Catch ex As Exception
-        End Try
     End Sub
 End Class
 
