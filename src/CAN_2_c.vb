@@ -490,8 +490,8 @@ Public Class CAN_2_c
                     StringConv = collecttime.Text
                     StringConv = StringConv.Replace(".", "")        ' //10.500 numeric group separator dots need to be removed for conversion
                     StringConv = StringConv.Replace(",", "")        ' //10.500
-                    baudstring = baudstring.Replace(Chr(160), "")   ' // space needs to be removed for conversion
-                    baudstring = baudstring.Replace(Chr(32), "")
+                    StringConv = StringConv.Replace(Chr(160), "")   ' // space needs to be removed for conversion
+                    StringConv = StringConv.Replace(Chr(32), "")
                     RMA1 = Convert.ToInt16(StringConv)
                     ' Caps the collect time at 10000 ms. For example, "12.000" is read as 12000
                     ' and sent as 10000.
