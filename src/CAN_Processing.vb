@@ -390,7 +390,7 @@ Public Class CAN_Processing
             ' writing is blocked.
             If _form1.FW_connected_device <= 2.2 Then
                 Thread.Sleep(100)
-                StorageFormatA.Text = "Off "
+                StorageFormatA.Text = "Off"
                 headline.Text = "Please upgrade device firmware for this option"
                 headline.ForeColor = Color.Red
                 WriteConfig.Enabled = False

@@ -188,7 +188,7 @@ Public Class IXDETIXLogger_c
             'unsigned short (1 Byte) fileformat 
             Select Case ComboProt.Text
                 Case "IXDETIX Binary"
-                    result.command.Data(result.n) = 2
+                    result.command.Data(result.n) = 1
                 Case "IXDETIX Text"
                     result.command.Data(result.n) = 2
                 Case "DRARERIA 2.0"

@@ -195,6 +195,12 @@ Namespace Global.Stubs
             End Select
         End Sub
 
+        ' The PT100 input of the analog block (raw Int32 at 40-43) reads the resistor plugged in:
+        ' 82 Ohm gives 70,419,021 and each further Ohm 860,018, as the Analog data page converts.
+        Public Sub PlugResistor(ohm As Double)
+            BitConverter.GetBytes(CInt(70419021 + (ohm - 82) * 860018)).CopyTo(Blocks(&H2115), 40)
+        End Sub
+
         ' A write goes over the stored block; bytes past its length (such as the General Settings
         ' hash) are kept. Digital I/O sums (24-39) change only when byte 75 is 255.
         Private Sub StoreBlock(type As UInt16, data As Byte())
