@@ -579,9 +579,8 @@ Public Class c_XML_Config_rw
         Dim DEC87_RW As Byte() = {87}
         Dim temp2(2) As Byte
 
-        ' Frame layout for each block: 0xAA 0x55, Type, Length, the byte 87 (ASCII "W"), the data
-        ' bytes, then CRC. The whole Data array is written, so its size must equal Length, or
-        ' every later frame in the file is shifted.
+        ' Frame layout for each block: 0xAA 0x55, Type, Length, the byte 87 (ASCII "W"), the first
+        ' Length data bytes, then CRC.
         WriteFileBinaryHEX.Write(DEC55_AA, 0, 2)
 
         ' Each 16-bit field goes out high byte first. On a little-endian host GetBytes puts the
@@ -597,7 +596,7 @@ Public Class c_XML_Config_rw
 
         WriteFileBinaryHEX.Write(DEC87_RW, 0, 1)
 
-        WriteFileBinaryHEX.Write(cmd.Data)
+        WriteFileBinaryHEX.Write(cmd.Data, 0, cmd.Length)
 
         ' CRC is copied from cmd as it is; nothing here computes it.
         temp2 = GetBytes(cmd.CRC)

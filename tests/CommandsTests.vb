@@ -1,0 +1,172 @@
+Imports System.Drawing
+Imports System.IO
+
+<Collection("App")>
+Public Class CommandsTests
+    Private ReadOnly App As App
+
+    Public Sub New(app As App)
+        Me.App = app
+    End Sub
+
+    Private Shared Function TempFile(name As String) As String
+        Dim dir As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Return Path.Combine(dir, name)
+    End Function
+
+    Private Sub SetBaud(baud As String)
+        Dim r = App.Form.RS232_1
+        App.SelectPage("(1st) RS232 / RS485")
+        App.WaitUi(Function() r.ReadConfig.BackColor <> Color.Yellow)
+        App.Ui(Sub()
+                   r.ComboBaud.Text = baud
+                   r.WriteConfig.PerformClick()
+               End Sub)
+        App.WaitUi(Function() r.WriteConfig.BackColor <> Color.Yellow)
+    End Sub
+
+    Private Function BaudOnDevice() As String
+        Dim r = App.Form.RS232_1
+        App.SelectPage("(1st) RS232 / RS485")
+        App.WaitUi(Function() r.ReadConfig.BackColor <> Color.Yellow)
+        Return New String(App.Ui(Function() r.ComboBaud.Text).Where(Function(ch) Char.IsDigit(ch)).ToArray())
+    End Function
+
+    <Fact>
+    Public Sub BackupWritesAllBlocksAndRestoreBringsASettingBack()
+        App.OpenPort()
+        Dim d = App.Form.DeviceControl
+        SetBaud("57600")
+        Dim xml As String = TempFile("backup.xml")
+        App.SelectPage("Device Control")
+        App.Post(Sub() d.Button1.PerformClick())
+        App.AnswerFileDialog(xml)
+        App.WaitUi(Function() d.Button1.BackColor = Color.Green, 60)
+        Dim blocks = XDocument.Load(xml).Root.Elements().Where(Function(e) e.Attribute("Type") IsNot Nothing).ToList()
+        Assert.Equal(19, blocks.Count)
+        Assert.DoesNotContain(blocks, Function(e) e.Attribute("Type").Value = "0")
+        Assert.Contains(blocks, Function(e) e.Name.LocalName = "DigitalIO" AndAlso e.Attribute("Length").Value = "150")
+
+        ' The binary backup: a 4-byte header, then frames AA 55 type length 'W' data CRC.
+        Dim bin As String = TempFile("backup.bin")
+        App.Post(Sub() d.Button3.PerformClick())
+        App.AnswerFileDialog(bin)
+        App.WaitUi(Function() d.Button3.BackColor <> Color.Yellow AndAlso File.Exists(bin) AndAlso New FileInfo(bin).Length > 0, 60)
+        Dim bytes As Byte() = File.ReadAllBytes(bin)
+        Dim pos As Integer = 4
+        Dim frames As Integer = 0
+        While pos + 7 <= bytes.Length AndAlso bytes(pos) = &HAA AndAlso bytes(pos + 1) = &H55
+            pos += 7 + (bytes(pos + 4) * 256 + bytes(pos + 5)) + 2
+            frames += 1
+        End While
+        Assert.True(frames >= 19, "frames read in step: " & frames)
+
+        SetBaud("4800")
+        App.SelectPage("Device Control")
+        App.Post(Sub() d.Button2.PerformClick())
+        App.AnswerFileDialog(xml)
+        App.WaitUi(Function() d.Button2.Text = "Restore (XML)" AndAlso d.Button2.BackColor <> Color.Yellow, 60)
+        Assert.Equal("57600", BaudOnDevice())
+    End Sub
+
+    <Fact>
+    Public Sub StatisticsShowAndReset()
+        App.OpenPort()
+        Dim c = App.Form.CAN_2
+        App.SelectPage("Device Control")
+        App.WaitUi(Function() c.CAN2received.Text <> "" AndAlso CLng(c.CAN2received.Text) > 5)
+        App.Ui(Sub() App.Form.DeviceControl.ResetStats.PerformClick())
+        App.WaitUi(Function() CLng(c.CAN2received.Text) < 5)
+    End Sub
+
+    <Fact>
+    Public Sub RebootAndFactoryDefaultReopenThePort()
+        App.OpenPort()
+        Dim d = App.Form.DeviceControl
+        SetBaud("38400")
+        App.SelectPage("Device Control")
+        App.Post(Sub() d.RebootDevice.PerformClick())
+        App.WaitUi(Function() Not App.Form.ComPortConfig.SerialCOMPort.IsOpen)
+        App.WaitUi(Function() App.Form.ComPortConfig.SerialCOMPort.IsOpen AndAlso App.Form.Simple_Commands.FWVersionRead.Text = "2.95", 30)
+        Assert.Equal("38400", BaudOnDevice())
+
+        App.SelectPage("Device Control")
+        App.Post(Sub() d.DefaultConfiguration.PerformClick())
+        App.AnswerMessageBox("Yes")
+        App.WaitUi(Function() Not App.Form.ComPortConfig.SerialCOMPort.IsOpen)
+        App.WaitUi(Function() App.Form.ComPortConfig.SerialCOMPort.IsOpen AndAlso App.Form.Simple_Commands.FWVersionRead.Text = "2.95", 40)
+        Assert.Equal("115200", BaudOnDevice())
+    End Sub
+
+    <Fact>
+    Public Sub GeneratedFirmwareIsCheckedUploadedAndApplied()
+        ' The generator is in the tree only when the config names this machine "SuperMaster".
+        Dim config As String = Path.Combine(Application.LocalUserAppDataPath, "tallavo0_config.xml")
+        App.Ui(Sub() App.Form.Config.LorsatecMaster = "SuperMaster")
+        Restart()
+        Assert.True(File.ReadAllText(config).Contains("SuperMaster"))
+
+        Dim raw As String = TempFile("firmware.raw")
+        File.WriteAllBytes(raw, Enumerable.Range(0, 701).Select(Function(i) CByte(i Mod 251)).ToArray())
+        Dim image As String = Generate(raw, "3", "7")
+        App.OpenPort()
+        Dim u = App.Form.FWUpdate
+        App.SelectPage("Firmware Update")
+        App.Post(Sub() u.ChooseFWFile.PerformClick())
+        App.AnswerFileDialog(raw)
+        App.WaitUi(Function() u.FWInfo.Text.StartsWith("Error reading FW image (not a valid format)"))
+        Update(image)
+        Assert.Contains("FW Version: 3.07", App.Ui(Function() u.FWInfo.Text))
+        Assert.Contains("Type: Main Firmware", App.Ui(Function() u.FWInfo.Text))
+        Assert.Equal("3.07", App.Ui(Function() App.Form.Simple_Commands.FWVersionRead.Text))
+
+        ' Back to the stand-in's own version for the other tests.
+        Update(Generate(raw, "2", "95"))
+        Assert.Equal("2.95", App.Ui(Function() App.Form.Simple_Commands.FWVersionRead.Text))
+        ' An upload stops the statistics polling for the rest of the session: start anew.
+        Restart()
+    End Sub
+
+    Private Sub Restart()
+        App.Ui(Sub()
+                   App.Form.ComPortConfig.CloseCOMPorts()
+                   App.Form.Close()
+               End Sub)
+        App.Form.syslogwriter.Close()
+        App.Start()
+    End Sub
+
+    ''' <summary>Generates avi40up.bin beside the raw image on the Firmware Generator page.</summary>
+    Private Function Generate(raw As String, main As String, minor As String) As String
+        Dim g = App.Form.FirmwareGenerator
+        Dim image As String = Path.Combine(Path.GetDirectoryName(raw), "avi40up.bin")
+        If File.Exists(image) Then File.Delete(image)
+        App.SelectPage("Firmware Generator")
+        App.Ui(Sub()
+                   g.FWFile.Text = raw
+                   g.TypeFirmware.Checked = True
+                   g.FWVersionMain.Text = main
+                   g.FWVersionSub.Text = minor
+               End Sub)
+        App.Post(Sub() g.FWUpload.PerformClick())
+        App.WaitUntil(Function() File.Exists(image) AndAlso New FileInfo(image).Length > 700, 20)
+        App.WaitUi(Function() g.FWUpload.BackColor <> Color.Yellow)
+        Return image
+    End Function
+
+    ''' <summary>Checks, uploads and applies an image on the Firmware Update page, then reopens the port.</summary>
+    Private Sub Update(image As String)
+        Dim u = App.Form.FWUpdate
+        App.SelectPage("Firmware Update")
+        App.Post(Sub() u.ChooseFWFile.PerformClick())
+        App.AnswerFileDialog(image)
+        App.WaitUi(Function() u.FWInfo.Text.Contains("FW Version"))
+        App.Ui(Sub() u.ProgressUpload.Value = 0)
+        App.Post(Sub() u.FWUpload.PerformClick())
+        App.WaitUi(Function() u.FWUpload.BackColor = Color.Transparent AndAlso u.ProgressUpload.Value = u.ProgressUpload.Maximum, 60)
+        App.Post(Sub() u.DoUpdate.PerformClick())
+        App.WaitUi(Function() Not App.Form.ComPortConfig.SerialCOMPort.IsOpen, 30)
+        App.OpenPort()
+    End Sub
+End Class
