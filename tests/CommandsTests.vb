@@ -110,6 +110,18 @@ Public Class CommandsTests
         Dim raw As String = TempFile("firmware.raw")
         File.WriteAllBytes(raw, Enumerable.Range(0, 701).Select(Function(i) CByte(i Mod 251)).ToArray())
         Dim image As String = Generate(raw, "3", "7")
+
+        ' The combined image: bootloader, zeros up to 32768, then the firmware.
+        Dim boot As String = Path.Combine(Path.GetDirectoryName(raw), "boot.bin")
+        File.WriteAllBytes(boot, Enumerable.Repeat(CByte(&H5A), 100).ToArray())
+        App.Ui(Sub() App.Form.FirmwareGenerator.BootFile.Text = boot)
+        App.Post(Sub() App.Form.FirmwareGenerator.Button2.PerformClick())
+        Dim combined As String = Path.Combine(Path.GetDirectoryName(raw), "avi_combined_image.bin")
+        App.WaitUntil(Function() File.Exists(combined) AndAlso New FileInfo(combined).Length = 32768 + 701, 20)
+        Dim bytes As Byte() = File.ReadAllBytes(combined)
+        Assert.Equal(&H5A, bytes(99))
+        Assert.Equal(0, bytes(32767))
+        Assert.Equal(File.ReadAllBytes(raw), bytes.Skip(32768).ToArray())
         App.OpenPort()
         Dim u = App.Form.FWUpdate
         App.SelectPage("Firmware Update")
