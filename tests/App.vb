@@ -61,6 +61,23 @@ Public Class App
         Ui(Sub() Form.TreeView.SelectedNode = AllNodes(Form.TreeView.Nodes).First(Function(n) n.Text = text))
     End Sub
 
+    ''' <summary>Waits until a page's button is no longer yellow, that is the reply has been shown.</summary>
+    Public Sub WaitReply(button As Func(Of Button))
+        WaitUi(Function() button().BackColor <> Drawing.Color.Yellow)
+    End Sub
+
+    ''' <summary>Clicks a Read or Write button and waits for the reply.</summary>
+    Public Sub Press(button As Func(Of Button))
+        Ui(Sub() button().PerformClick())
+        WaitReply(button)
+    End Sub
+
+    ''' <summary>Chooses a page and waits for the read it starts.</summary>
+    Public Sub Open(page As String, read As Func(Of Button))
+        SelectPage(page)
+        WaitReply(read)
+    End Sub
+
     Public Shared Function AllNodes(nodes As TreeNodeCollection) As IEnumerable(Of TreeNode)
         Return nodes.Cast(Of TreeNode)().SelectMany(Function(n) {n}.Concat(AllNodes(n.Nodes)))
     End Function

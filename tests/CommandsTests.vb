@@ -18,18 +18,18 @@ Public Class CommandsTests
     Private Sub SetBaud(baud As String)
         Dim r = App.Form.RS232_1
         App.SelectPage("(1st) RS232 / RS485")
-        App.WaitUi(Function() r.ReadConfig.BackColor <> Color.Yellow)
+        App.WaitReply(Function() r.ReadConfig)
         App.Ui(Sub()
                    r.ComboBaud.Text = baud
                    r.WriteConfig.PerformClick()
                End Sub)
-        App.WaitUi(Function() r.WriteConfig.BackColor <> Color.Yellow)
+        App.WaitReply(Function() r.WriteConfig)
     End Sub
 
     Private Function BaudOnDevice() As String
         Dim r = App.Form.RS232_1
         App.SelectPage("(1st) RS232 / RS485")
-        App.WaitUi(Function() r.ReadConfig.BackColor <> Color.Yellow)
+        App.WaitReply(Function() r.ReadConfig)
         Return New String(App.Ui(Function() r.ComboBaud.Text).Where(Function(ch) Char.IsDigit(ch)).ToArray())
     End Function
 
@@ -163,7 +163,7 @@ Public Class CommandsTests
                End Sub)
         App.Post(Sub() g.FWUpload.PerformClick())
         App.WaitUntil(Function() File.Exists(image) AndAlso New FileInfo(image).Length > 700, 20)
-        App.WaitUi(Function() g.FWUpload.BackColor <> Color.Yellow)
+        App.WaitReply(Function() g.FWUpload)
         Return image
     End Function
 

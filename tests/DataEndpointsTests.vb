@@ -9,15 +9,11 @@ Public Class DataEndpointsTests
         app.OpenPort()
     End Sub
 
-    Private Sub WaitReply(button As Func(Of Button))
-        App.WaitUi(Function() button().BackColor <> Color.Yellow)
-    End Sub
-
     <Fact>
     Public Sub UsbStickRoundTripsFileModesMountAndSync()
         Dim u = App.Form.USBstick
         App.SelectPage("USB Stick")
-        WaitReply(Function() u.ReadConfig)
+        App.WaitReply(Function() u.ReadConfig)
         Dim one As String = App.Ui(Function() u.FileOneType.Items(u.FileOneType.Items.Count - 1).ToString())
         Dim two As String = App.Ui(Function() u.FileTwoType.Items(1).ToString())
         Dim mount As Boolean = Not App.Ui(Function() u.FastMount.Checked)
@@ -28,7 +24,7 @@ Public Class DataEndpointsTests
                    u.FSsynctime.Text = "2500"
                    u.WriteConfig.PerformClick()
                End Sub)
-        WaitReply(Function() u.WriteConfig)
+        App.WaitReply(Function() u.WriteConfig)
         App.Ui(Sub()
                    u.FileOneType.Text = ""
                    u.FileTwoType.Text = ""
@@ -36,7 +32,7 @@ Public Class DataEndpointsTests
                    u.FSsynctime.Text = ""
                    u.ReadConfig.PerformClick()
                End Sub)
-        WaitReply(Function() u.ReadConfig)
+        App.WaitReply(Function() u.ReadConfig)
         Assert.Equal({one, two, "2500"}, App.Ui(Function() {u.FileOneType.Text, u.FileTwoType.Text, u.FSsynctime.Text.Trim()}))
         Assert.Equal(mount, App.Ui(Function() u.FastMount.Checked))
     End Sub
@@ -45,7 +41,7 @@ Public Class DataEndpointsTests
     Public Sub UsbFormatIsSentAfterItsConfirmationAndThePortReopens()
         Dim u = App.Form.USBstick
         App.SelectPage("USB Stick")
-        WaitReply(Function() u.ReadConfig)
+        App.WaitReply(Function() u.ReadConfig)
         App.Post(Sub() u.formatstick.Text = "KILLALL")
         App.AnswerMessageBox("Yes")
         App.AnswerMessageBox("OK")
@@ -57,7 +53,7 @@ Public Class DataEndpointsTests
     Public Sub NetworkEndpointRoundTripsAndRefusesAnInvalidTarget()
         Dim n = App.Form.IPendpoint
         App.SelectPage("Network (IP)")
-        WaitReply(Function() n.ReadConfig)
+        App.WaitReply(Function() n.ReadConfig)
         App.Ui(Sub()
                    n.Protocol1.Text = "TCP/IP (client)"
                    n.TargetIP1.Text = "192.168.7.20"
@@ -65,14 +61,14 @@ Public Class DataEndpointsTests
                    n.LocalPort1.Text = "5021"
                    n.WriteConfig.PerformClick()
                End Sub)
-        WaitReply(Function() n.WriteConfig)
+        App.WaitReply(Function() n.WriteConfig)
         App.Ui(Sub()
                    n.Protocol1.Text = ""
                    n.TargetIP1.Text = ""
                    n.TargetPort1.Text = ""
                    n.ReadConfig.PerformClick()
                End Sub)
-        WaitReply(Function() n.ReadConfig)
+        App.WaitReply(Function() n.ReadConfig)
         Assert.Equal("TCP/IP (client)", App.Ui(Function() n.Protocol1.Text))
         Assert.Equal("192.168.7.20", App.Ui(Function() n.TargetIP1.Text.Replace(" ", "")))
         Assert.Equal("5020", App.Ui(Function() n.TargetPort1.Text.Trim()))
@@ -89,7 +85,7 @@ Public Class DataEndpointsTests
     Public Sub CloudSettingsRoundTripAndUploadTest()
         Dim c = App.Form.CloudSettings
         App.SelectPage("Cloud Settings")
-        WaitReply(Function() c.ReadConfig)
+        App.WaitReply(Function() c.ReadConfig)
         Dim mode As String = App.Ui(Function() c.CloudMode.Items(c.CloudMode.Items.Count - 1).ToString())
         Dim update As Boolean = Not App.Ui(Function() c.FWrUpdate.Checked)
         App.Ui(Sub()
@@ -100,7 +96,7 @@ Public Class DataEndpointsTests
                    c.FWrUpdate.Checked = update
                    c.WriteConfig.PerformClick()
                End Sub)
-        WaitReply(Function() c.WriteConfig)
+        App.WaitReply(Function() c.WriteConfig)
         App.Ui(Sub()
                    c.CloudMode.Text = ""
                    c.FTPServer.Text = ""
@@ -109,7 +105,7 @@ Public Class DataEndpointsTests
                    c.FWrUpdate.Checked = Not update
                    c.ReadConfig.PerformClick()
                End Sub)
-        WaitReply(Function() c.ReadConfig)
+        App.WaitReply(Function() c.ReadConfig)
         Assert.Equal({mode, "ftp.example.org", "logger", "s3cret"}, App.Ui(Function() {c.CloudMode.Text, c.FTPServer.Text.Trim(), c.FTPUser.Text.Trim(), c.FTPPass.Text.Trim()}))
         Assert.Equal(update, App.Ui(Function() c.FWrUpdate.Checked))
 

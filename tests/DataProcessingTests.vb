@@ -9,15 +9,6 @@ Public Class DataProcessingTests
         app.OpenPort()
     End Sub
 
-    Private Sub WaitReply(button As Func(Of Button))
-        App.WaitUi(Function() button().BackColor <> Color.Yellow)
-    End Sub
-
-    Private Sub Open(page As String, read As Func(Of Button))
-        App.SelectPage(page)
-        WaitReply(read)
-    End Sub
-
     ''' <summary>Sets each box to another entry of its list, writes, blanks them, reads, and
     ''' checks that the read shows what was written.</summary>
     Private Sub RoundTrip(read As Func(Of Button), write As Func(Of Button), ParamArray boxes As Func(Of ComboBox)())
@@ -28,29 +19,29 @@ Public Class DataProcessingTests
                    Next
                    write().PerformClick()
                End Sub)
-        WaitReply(write)
+        App.WaitReply(write)
         App.Ui(Sub()
                    For Each b In boxes
                        b().Text = ""
                    Next
                    read().PerformClick()
                End Sub)
-        WaitReply(read)
+        App.WaitReply(read)
         Assert.Equal(chosen, App.Ui(Function() boxes.Select(Function(b) b().Text).ToList()))
     End Sub
 
     Private Sub SetFunction(name As String)
         Dim g = App.Form.GeneralSetting
-        Open("General Settings", Function() g.ReadConfig)
+        App.Open("General Settings", Function() g.ReadConfig)
         App.Ui(Sub() g.TreeView1.SelectedNode = App.AllNodes(g.TreeView1.Nodes).First(Function(n) n.Name = name))
         App.Ui(Sub() g.WriteConfig.PerformClick())
-        WaitReply(Function() g.WriteConfig)
+        App.WaitReply(Function() g.WriteConfig)
     End Sub
 
     <Fact>
     Public Sub SerialDataGenericRoundTripsEndpointsAndFormats()
         Dim s = App.Form.SerialGeneric
-        Open("Serial data (generic)", Function() s.ReadConfig)
+        App.Open("Serial data (generic)", Function() s.ReadConfig)
         RoundTrip(Function() s.ReadConfig, Function() s.WriteConfig,
                   Function() s.FileEndpointA, Function() s.StorageFormatA, Function() s.NetEndpointA, Function() s.Store1Pos1,
                   Function() s.FileEndpointB, Function() s.StorageFormatB)
@@ -59,7 +50,7 @@ Public Class DataProcessingTests
     <Fact>
     Public Sub CanDataGenericRoundTripsEndpointsAndFormats()
         Dim c = App.Form.CANGeneric
-        Open("CAN data (generic)", Function() c.ReadConfig)
+        App.Open("CAN data (generic)", Function() c.ReadConfig)
         RoundTrip(Function() c.ReadConfig, Function() c.WriteConfig,
                   Function() c.FileEndpointA, Function() c.StorageFormatA, Function() c.NetEndpointA, Function() c.FileEndpointB)
     End Sub
@@ -69,7 +60,7 @@ Public Class DataProcessingTests
         ' The calibration buttons are there for the IXDETIX logger function.
         SetFunction("40_IXDETIX_Log")
         Dim a = App.Form.AnalogGeneric
-        Open("Analog data (generic)", Function() a.ReadConfig)
+        App.Open("Analog data (generic)", Function() a.ReadConfig)
         RoundTrip(Function() a.ReadConfig, Function() a.WriteConfig, Function() a.FileEndpoint, Function() a.StorageFormat)
         Global.Stubs.Logger.Instance.PlugResistor(100)
         App.WaitUi(Function() a.PT1xR.Text.StartsWith("100"))
@@ -92,7 +83,7 @@ Public Class DataProcessingTests
         App.Ui(Sub() a.TextBox.Text = "PT1")
         App.Post(Sub() a.CalClear.PerformClick())
         App.AnswerMessageBox("OK")
-        WaitReply(Function() a.WriteConfig)
+        App.WaitReply(Function() a.WriteConfig)
         App.Ui(Sub() a.Slope.Text = "")
         App.Ui(Sub() a.ReadConfig.PerformClick())
         App.WaitUi(Function() a.Slope.Text = "1000")
@@ -103,19 +94,19 @@ Public Class DataProcessingTests
     Public Sub IxdetixLoggerRoundTripsAndRunsItsCalibrations()
         SetFunction("40_IXDETIX_Log")
         Dim x = App.Form.IXDETIXLogger
-        Open("IXDETIX R117 Logger", Function() x.ReadConfig)
+        App.Open("IXDETIX R117 Logger", Function() x.ReadConfig)
         App.Ui(Sub()
                    x.ComboProt.Text = "IXDETIX Binary"
                    x.TextDriver.Text = "Ann"
                    x.WriteConfig.PerformClick()
                End Sub)
-        WaitReply(Function() x.WriteConfig)
+        App.WaitReply(Function() x.WriteConfig)
         App.Ui(Sub()
                    x.ComboProt.Text = ""
                    x.TextDriver.Text = ""
                    x.ReadConfig.PerformClick()
                End Sub)
-        WaitReply(Function() x.ReadConfig)
+        App.WaitReply(Function() x.ReadConfig)
         Assert.Equal("IXDETIX Binary", App.Ui(Function() x.ComboProt.Text))
         Assert.StartsWith("Ann", App.Ui(Function() x.TextDriver.Text))
 
@@ -141,12 +132,12 @@ Public Class DataProcessingTests
         SetFunction("40_DRARERIA_Log")
         Dim d = App.Form.DRARERIALogger
         App.SelectPage("DRARERIA Logger")
-        App.WaitUi(Function() App.Form.IXDETIXLogger.ReadConfig.BackColor <> Color.Yellow)
+        App.WaitReply(Function() App.Form.IXDETIXLogger.ReadConfig)
         App.Ui(Sub()
                    d.TextNotes.Text = "north route"
                    d.WriteConfig.PerformClick()
                End Sub)
-        App.WaitUi(Function() App.Form.IXDETIXLogger.WriteConfig.BackColor <> Color.Yellow)
+        App.WaitReply(Function() App.Form.IXDETIXLogger.WriteConfig)
         App.Ui(Sub()
                    d.TextNotes.Text = ""
                    d.ReadConfig.PerformClick()

@@ -9,17 +9,6 @@ Public Class DeviceConfigurationTests
         app.OpenPort()
     End Sub
 
-    ''' <summary>Clicks a button and waits until the page has shown the device's reply.</summary>
-    Private Sub Click(button As Func(Of Button))
-        App.Ui(Sub() button().PerformClick())
-        App.WaitUi(Function() button().BackColor <> Color.Yellow)
-    End Sub
-
-    Private Sub Open(page As String, read As Func(Of Button))
-        App.SelectPage(page)
-        App.WaitUi(Function() read().BackColor <> Color.Yellow)
-    End Sub
-
     Private Function Pages() As List(Of String)
         Return App.Ui(Function() App.AllNodes(App.Form.TreeView.Nodes).Select(Function(n) n.Text).ToList())
     End Function
@@ -31,43 +20,43 @@ Public Class DeviceConfigurationTests
     <Fact>
     Public Sub GeneralSettingsWritesNameAndFunction()
         Dim g = App.Form.GeneralSetting
-        Open("General Settings", Function() g.ReadConfig)
+        App.Open("General Settings", Function() g.ReadConfig)
         Assert.Equal("2.95", App.Ui(Function() g.FWVersionRead.Text))
         App.Ui(Sub() g.DeviceName.Text = "Pump house 7")
         SelectFunction("40_IXDETIX_Log")
-        Click(Function() g.WriteConfig)
+        App.Press(Function() g.WriteConfig)
         App.Ui(Sub() g.DeviceName.Text = "")
-        Click(Function() g.ReadConfig)
+        App.Press(Function() g.ReadConfig)
         Assert.StartsWith("Pump house 7", App.Ui(Function() g.DeviceName.Text))
         Assert.Equal("4.0 IXDETIX Logger", App.Ui(Function() g.SelectedLogger.Text))
         Assert.Contains("IXDETIX R117 Logger", Pages())
 
         SelectFunction("GenericDevice")
-        Click(Function() g.WriteConfig)
+        App.Press(Function() g.WriteConfig)
         Assert.DoesNotContain("IXDETIX R117 Logger", Pages())
     End Sub
 
     <Fact>
     Public Sub GlobalHWSettingHidesTheInterfacesTheDeviceLacks()
         Dim h = App.Form.GlobalHWSetting
-        Open("Global HW setting", Function() h.ReadConfig)
+        App.Open("Global HW setting", Function() h.ReadConfig)
         Assert.True(App.Ui(Function() h.CAN_2.Checked))
         App.Ui(Sub() h.CAN_2.Checked = False)
-        Click(Function() h.WriteConfig)
+        App.Press(Function() h.WriteConfig)
         App.Ui(Sub() h.CAN_2.Checked = True)
-        Click(Function() h.ReadConfig)
+        App.Press(Function() h.ReadConfig)
         Assert.False(App.Ui(Function() h.CAN_2.Checked))
         Assert.DoesNotContain("(2nd) CAN", Pages())
 
         App.Ui(Sub() h.CAN_2.Checked = True)
-        Click(Function() h.WriteConfig)
+        App.Press(Function() h.WriteConfig)
         Assert.Contains("(2nd) CAN", Pages())
     End Sub
 
     <Fact>
     Public Sub TimeAndDateShowsAndSetsTheDeviceClockAndOptions()
         Dim t = App.Form.TimeAndDate
-        Open("Time and Date", Function() t.ReadConfig)
+        App.Open("Time and Date", Function() t.ReadConfig)
         App.Ui(Sub()
                    t.DateTime.Text = "2031/02/03 04:05:06"
                    t.SetTime.PerformClick()
@@ -96,41 +85,41 @@ Public Class DeviceConfigurationTests
     <Fact>
     Public Sub WiFiSettingsRoundTripAndLinkStatus()
         Dim w = App.Form.WiFiSettings
-        Open("WiFi Settings", Function() w.ReadConfig)
+        App.Open("WiFi Settings", Function() w.ReadConfig)
         App.WaitUi(Function() w.LinkUpDown.Text = "Connected")
         App.Ui(Sub() w.WiFiSet1_SSID.Text = "field-net")
-        Click(Function() w.WriteConfig)
+        App.Press(Function() w.WriteConfig)
         App.Ui(Sub() w.WiFiSet1_SSID.Text = "")
-        Click(Function() w.ReadConfig)
+        App.Press(Function() w.ReadConfig)
         Assert.Equal("field-net", App.Ui(Function() w.WiFiSet1_SSID.Text.Trim()))
     End Sub
 
     <Fact>
     Public Sub EthernetSettingsRoundTrip()
         Dim eth = App.Form.EthSettings
-        Open("Ethernet Settings", Function() eth.ReadConfig)
+        App.Open("Ethernet Settings", Function() eth.ReadConfig)
         App.Ui(Sub() eth.ETH_IP.Text = "10.1.2.3")
-        Click(Function() eth.WriteConfig)
+        App.Press(Function() eth.WriteConfig)
         App.Ui(Sub() eth.ETH_IP.Text = "")
-        Click(Function() eth.ReadConfig)
+        App.Press(Function() eth.ReadConfig)
         Assert.Equal("10.1.2.3", App.Ui(Function() eth.ETH_IP.Text.Replace(" ", "")))
     End Sub
 
     <Fact>
     Public Sub SystemLogSavesSwitchesAndLevels()
         Dim s = App.Form.System_Log
-        Open("System Log", Function() s.SysLog_Read)
+        App.Open("System Log", Function() s.SysLog_Read)
         Dim onOff As Boolean = Not App.Ui(Function() s.SysLogOnOff.Checked)
         App.Ui(Sub()
                    s.SysLogOnOff.Checked = onOff
                    s.SysLogCAN.Value = 7
                End Sub)
-        Click(Function() s.SysLog_Save)
+        App.Press(Function() s.SysLog_Save)
         App.Ui(Sub()
                    s.SysLogOnOff.Checked = Not onOff
                    s.SysLogCAN.Value = 0
                End Sub)
-        Click(Function() s.SysLog_Read)
+        App.Press(Function() s.SysLog_Read)
         Assert.Equal(onOff, App.Ui(Function() s.SysLogOnOff.Checked))
         Assert.Equal(7, App.Ui(Function() s.SysLogCAN.Value))
     End Sub

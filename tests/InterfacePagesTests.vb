@@ -11,12 +11,6 @@ Public Class InterfacePagesTests
         Return New String(text.Where(Function(c) Char.IsDigit(c)).ToArray())
     End Function
 
-    ''' <summary>Clicks a page's Read Config and waits until its reply has been shown.</summary>
-    Private Sub Read(button As Func(Of Button))
-        App.Ui(Sub() button().PerformClick())
-        App.WaitUi(Function() button().BackColor <> Drawing.Color.Yellow)
-    End Sub
-
     <Fact>
     Public Sub FirstRS232ReadsItsBlockFromTheDevice()
         App.Ui(Sub()
@@ -24,7 +18,7 @@ Public Class InterfacePagesTests
                    App.Form.RS232_1.ComboStop.Text = "2"
                End Sub)
         App.SelectPage("(1st) RS232 / RS485")
-        App.WaitUi(Function() App.Form.RS232_1.ReadConfig.BackColor <> Drawing.Color.Yellow)
+        App.WaitReply(Function() App.Form.RS232_1.ReadConfig)
         Assert.Equal("8", App.Ui(Function() App.Form.RS232_1.ComboDatabits.Text))
         Assert.Equal("1", App.Ui(Function() App.Form.RS232_1.ComboStop.Text))
     End Sub
@@ -32,38 +26,38 @@ Public Class InterfacePagesTests
     <Fact>
     Public Sub FirstRS232WritesItsOwnBlockAndNotTheSecondPorts()
         App.SelectPage("(1st) RS232 / RS485")
-        App.WaitUi(Function() App.Form.RS232_1.ReadConfig.BackColor <> Drawing.Color.Yellow)
+        App.WaitReply(Function() App.Form.RS232_1.ReadConfig)
         App.Ui(Sub()
                    App.Form.RS232_1.ComboBaud.Text = "19200"
                    App.Form.RS232_1.ComboParity.Text = "odd"
                    App.Form.RS232_1.WriteConfig.PerformClick()
                End Sub)
-        App.WaitUi(Function() App.Form.RS232_1.WriteConfig.BackColor <> Drawing.Color.Yellow)
+        App.WaitReply(Function() App.Form.RS232_1.WriteConfig)
         App.Ui(Sub()
                    App.Form.RS232_1.ComboBaud.Text = "0"
                    App.Form.RS232_1.ComboParity.Text = "even"
                End Sub)
-        Read(Function() App.Form.RS232_1.ReadConfig)
+        App.Press(Function() App.Form.RS232_1.ReadConfig)
         Assert.Equal("19200", Digits(App.Ui(Function() App.Form.RS232_1.ComboBaud.Text)))
         Assert.Equal("odd", App.Ui(Function() App.Form.RS232_1.ComboParity.Text))
 
         App.SelectPage("(2nd) RS232 / RS485")
-        App.WaitUi(Function() App.Form.RS232_2.ReadConfig.BackColor <> Drawing.Color.Yellow)
+        App.WaitReply(Function() App.Form.RS232_2.ReadConfig)
         Assert.NotEqual("19200", Digits(App.Ui(Function() App.Form.RS232_2.ComboBaud.Text)))
     End Sub
 
     <Fact>
     Public Sub ImuSettingsRoundTrip()
         App.SelectPage("IMU Settings")
-        App.WaitUi(Function() App.Form.IMUSettings.ReadConfig.BackColor <> Drawing.Color.Yellow)
+        App.WaitReply(Function() App.Form.IMUSettings.ReadConfig)
         Dim other As String = If(App.Ui(Function() App.Form.IMUSettings.ComboStream.Text) = "Custom MAR3", "IMU Network", "Custom MAR3")
         App.Ui(Sub()
                    App.Form.IMUSettings.ComboStream.Text = other
                    App.Form.IMUSettings.WriteConfig.PerformClick()
                End Sub)
-        App.WaitUi(Function() App.Form.IMUSettings.WriteConfig.BackColor <> Drawing.Color.Yellow)
+        App.WaitReply(Function() App.Form.IMUSettings.WriteConfig)
         App.Ui(Sub() App.Form.IMUSettings.ComboStream.Text = "")
-        Read(Function() App.Form.IMUSettings.ReadConfig)
+        App.Press(Function() App.Form.IMUSettings.ReadConfig)
         Assert.Equal(other, App.Ui(Function() App.Form.IMUSettings.ComboStream.Text))
     End Sub
 
@@ -95,7 +89,7 @@ Public Class InterfacePagesTests
     Public Sub SecondRS232RoundTripsItsPortSettings()
         Dim r = App.Form.RS232_2
         App.SelectPage("(2nd) RS232 / RS485")
-        App.WaitUi(Function() r.ReadConfig.BackColor <> Drawing.Color.Yellow)
+        App.WaitReply(Function() r.ReadConfig)
         App.Ui(Sub()
                    r.ComboProt.Text = "Char Terminated"
                    r.endchar.Text = "0D"
@@ -104,13 +98,13 @@ Public Class InterfacePagesTests
                    r.collecttime.Text = "1.200"
                    r.WriteConfig.PerformClick()
                End Sub)
-        App.WaitUi(Function() r.WriteConfig.BackColor <> Drawing.Color.Yellow)
+        App.WaitReply(Function() r.WriteConfig)
         App.Ui(Sub()
                    r.ComboStream.Text = ""
                    r.LocalLoopBack.Checked = False
                    r.collecttime.Text = ""
                End Sub)
-        Read(Function() r.ReadConfig)
+        App.Press(Function() r.ReadConfig)
         Assert.Equal("Char Terminated", App.Ui(Function() r.ComboProt.Text))
         Assert.Equal("0D", App.Ui(Function() r.endchar.Text))
         Assert.Equal("Generic GPS", App.Ui(Function() r.ComboStream.Text))
@@ -122,7 +116,7 @@ Public Class InterfacePagesTests
     Public Sub SecondCanTakesACollectTimeWithASpaceSeparator()
         Dim c = App.Form.CAN_2
         App.SelectPage("(2nd) CAN")
-        App.WaitUi(Function() c.ReadConfig.BackColor <> Drawing.Color.Yellow)
+        App.WaitReply(Function() c.ReadConfig)
         App.Ui(Sub()
                    c.ComboBaud.Text = "250.000"
                    c.collecttime.Text = "1 500"
@@ -130,13 +124,13 @@ Public Class InterfacePagesTests
                    c.LineTermination.Checked = True
                    c.WriteConfig.PerformClick()
                End Sub)
-        App.WaitUi(Function() c.WriteConfig.BackColor <> Drawing.Color.Yellow)
+        App.WaitReply(Function() c.WriteConfig)
         App.Ui(Sub()
                    c.collecttime.Text = ""
                    c.FilterMode1.Text = "Off"
                    c.LineTermination.Checked = False
                End Sub)
-        Read(Function() c.ReadConfig)
+        App.Press(Function() c.ReadConfig)
         Assert.Equal("250000", Digits(App.Ui(Function() c.ComboBaud.Text)))
         Assert.Equal("1500", App.Ui(Function() c.collecttime.Text))
         Assert.Equal("Range", App.Ui(Function() c.FilterMode1.Text))
@@ -147,15 +141,15 @@ Public Class InterfacePagesTests
     Public Sub FirstCanRoundTripsAndClearResetsTheStatistics()
         Dim c = App.Form.CAN_1
         App.SelectPage("(1st) CAN")
-        App.WaitUi(Function() c.ReadConfig.BackColor <> Drawing.Color.Yellow)
+        App.WaitReply(Function() c.ReadConfig)
         App.Ui(Sub()
                    c.ComboStream.Text = "Generic CAN"
                    c.collecttime.Text = "700"
                    c.WriteConfig.PerformClick()
                End Sub)
-        App.WaitUi(Function() c.WriteConfig.BackColor <> Drawing.Color.Yellow)
+        App.WaitReply(Function() c.WriteConfig)
         App.Ui(Sub() c.collecttime.Text = "")
-        Read(Function() c.ReadConfig)
+        App.Press(Function() c.ReadConfig)
         Assert.Equal("700", App.Ui(Function() c.collecttime.Text))
         Assert.Equal("Generic CAN", App.Ui(Function() c.ComboStream.Text))
 
@@ -168,7 +162,7 @@ Public Class InterfacePagesTests
     Public Sub AdcRoundTripsItsSettingsAndShowsLiveValuesInTheChosenUnit()
         Dim a = App.Form.ADCSettings
         App.SelectPage("ADC Settings")
-        App.WaitUi(Function() a.ReadConfig.BackColor <> Drawing.Color.Yellow)
+        App.WaitReply(Function() a.ReadConfig)
         App.Ui(Sub()
                    a.ComboStream.Text = "Generic IO"
                    a.Sampling.Text = "50 Hz"
@@ -176,14 +170,14 @@ Public Class InterfacePagesTests
                    a.DiffSingle.Text = "All differential"
                    a.WriteConfig.PerformClick()
                End Sub)
-        App.WaitUi(Function() a.WriteConfig.BackColor <> Drawing.Color.Yellow)
+        App.WaitReply(Function() a.WriteConfig)
         App.Ui(Sub()
                    a.ComboStream.Text = ""
                    a.Sampling.Text = ""
                    a.Gain2.Text = ""
                    a.DiffSingle.Text = ""
                End Sub)
-        Read(Function() a.ReadConfig)
+        App.Press(Function() a.ReadConfig)
         Assert.Equal("Generic IO", App.Ui(Function() a.ComboStream.Text))
         Assert.Equal("50 Hz", App.Ui(Function() a.Sampling.Text))
         Assert.Equal("8", App.Ui(Function() a.Gain2.Text))
@@ -203,7 +197,7 @@ Public Class InterfacePagesTests
     Public Sub MilliampPageRoundTripsTargetAndRateAndShowsLiveValues()
         Dim m = App.Form.MA20_4
         App.SelectPage("4..20mA / 0..10V")
-        App.WaitUi(Function() m.ReadConfig.BackColor <> Drawing.Color.Yellow)
+        App.WaitReply(Function() m.ReadConfig)
         Dim target As String = App.Ui(Function() m.ComboStream.Items(m.ComboStream.Items.Count - 1).ToString())
         Dim rate As String = App.Ui(Function() m.Sampling.Items(1).ToString())
         App.Ui(Sub()
@@ -211,12 +205,12 @@ Public Class InterfacePagesTests
                    m.Sampling.Text = rate
                    m.WriteConfig.PerformClick()
                End Sub)
-        App.WaitUi(Function() m.WriteConfig.BackColor <> Drawing.Color.Yellow)
+        App.WaitReply(Function() m.WriteConfig)
         App.Ui(Sub()
                    m.ComboStream.Text = ""
                    m.Sampling.Text = ""
                End Sub)
-        Read(Function() m.ReadConfig)
+        App.Press(Function() m.ReadConfig)
         Assert.Equal(target, App.Ui(Function() m.ComboStream.Text))
         Assert.Equal(rate, App.Ui(Function() m.Sampling.Text))
 

@@ -146,7 +146,7 @@ Public Class MainWindowJobsTests
         Assert.True(App.Ui(Function() App.Form.ShellOut.Visible))
         ' A stored block makes the device send a log line.
         App.SelectPage("IMU Settings")
-        App.WaitUi(Function() App.Form.IMUSettings.ReadConfig.BackColor <> Drawing.Color.Yellow)
+        App.WaitReply(Function() App.Form.IMUSettings.ReadConfig)
         App.Ui(Sub() App.Form.IMUSettings.WriteConfig.PerformClick())
         App.WaitUi(Function() App.Form.ShellOut.Text.Contains("stored"))
         App.ClickLabel(App.Form.Label2)
