@@ -365,7 +365,7 @@ Public Class Cloud_Settings_c
             System.Array.ConstrainedCopy(BitConverter.GetBytes(TimeStamp), 0, CMD.command.Data, CMD.n, 8)
 
             'Cloud write Lock
-            CMD.n += 1
+            CMD.n += 8
             CMD.command.Data(CMD.n) = 0
 
             CMD.n = 177

@@ -709,6 +709,8 @@ Public Class Form1
 
     Private Sub Form1_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' Config is saved on every close, including the values changed during the session.
+        Config.COMAutoCon = ComPortConfig.COMAutoCon.Checked
+        Config.FWUpdateFile = FWUpdate.FWFile.Text
         XML_Config.XMLWriter_Config(Config)
     End Sub
 End Class

@@ -1071,8 +1071,6 @@ Public Class WiFiSettings_c
         Dim ArrayBytes() As Byte = New Byte(100) {}
         Dim i As Integer
 
-        localCMD = New COMPortConfig_c.BinaryCMD_s
-
         ' Status polls pause while a config read is pending, so the two requests do not
         ' interleave.
         If TimerGUI.Enabled Then        'skip if config screen is active.

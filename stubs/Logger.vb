@@ -100,6 +100,9 @@ Namespace Global.Stubs
 
         Private Sub Handle(type As UInt16, rw As Byte, data As Byte())
             If SettingsTypes.Contains(type) Then
+                ' A USB Stick block restored from a backup still starts with the reply's entry
+                ' header (sub-entry 1, entry number): the block is what follows it.
+                If type = &H3100 AndAlso data.Length > 5 AndAlso data(0) = 1 AndAlso data(1) = 0 Then data = data.Skip(5).ToArray()
                 If rw = RW_Write AndAlso data.Length > 0 Then StoreBlock(type, data)
                 Dim stored As Byte() = If(Blocks.ContainsKey(type), Blocks(type), New Byte() {})
                 If type = &H3100 Then stored = New Byte() {1, 0, 0, 0, 0}.Concat(stored).ToArray()

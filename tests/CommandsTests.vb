@@ -38,6 +38,9 @@ Public Class CommandsTests
         App.OpenPort()
         Dim d = App.Form.DeviceControl
         SetBaud("57600")
+        Dim u = App.Form.USBstick
+        App.Open("USB Stick", Function() u.ReadConfig)
+        Dim usb As String() = DataEndpointsTests.UsbValues(App)
         Dim xml As String = TempFile("backup.xml")
         App.SelectPage("Device Control")
         App.Post(Sub() d.Button1.PerformClick())
@@ -68,6 +71,14 @@ Public Class CommandsTests
         App.AnswerFileDialog(xml)
         App.WaitUi(Function() d.Button2.Text = "Restore (XML)" AndAlso d.Button2.BackColor <> Color.Yellow, 60)
         Assert.Equal("57600", BaudOnDevice())
+        App.Open("USB Stick", Function() u.ReadConfig)
+        App.Ui(Sub()
+                   u.FileOneType.Text = ""
+                   u.FileTwoType.Text = ""
+                   u.FSsynctime.Text = ""
+               End Sub)
+        App.Press(Function() u.ReadConfig)
+        Assert.Equal(usb, DataEndpointsTests.UsbValues(App))
     End Sub
 
     <Fact>

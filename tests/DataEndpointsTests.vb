@@ -14,6 +14,8 @@ Public Class DataEndpointsTests
         Dim u = App.Form.USBstick
         App.SelectPage("USB Stick")
         App.WaitReply(Function() u.ReadConfig)
+        ' The first read shows the block the device starts with, not the page's defaults.
+        Assert.Equal({"every day", "one file", "1000", "True"}, UsbValues(App))
         Dim one As String = App.Ui(Function() u.FileOneType.Items(u.FileOneType.Items.Count - 1).ToString())
         Dim two As String = App.Ui(Function() u.FileTwoType.Items(1).ToString())
         Dim mount As Boolean = Not App.Ui(Function() u.FastMount.Checked)
@@ -36,6 +38,12 @@ Public Class DataEndpointsTests
         Assert.Equal({one, two, "2500"}, App.Ui(Function() {u.FileOneType.Text, u.FileTwoType.Text, u.FSsynctime.Text.Trim()}))
         Assert.Equal(mount, App.Ui(Function() u.FastMount.Checked))
     End Sub
+
+    ''' <summary>The USB Stick page's file modes, sync time and fast mount, as shown.</summary>
+    Friend Shared Function UsbValues(app As App) As String()
+        Dim u = app.Form.USBstick
+        Return app.Ui(Function() {u.FileOneType.Text, u.FileTwoType.Text, u.FSsynctime.Text.Trim(), u.FastMount.Checked.ToString()})
+    End Function
 
     <Fact>
     Public Sub UsbFormatIsSentAfterItsConfirmationAndThePortReopens()
@@ -94,6 +102,7 @@ Public Class DataEndpointsTests
                    c.FTPUser.Text = "logger"
                    c.FTPPass.Text = "s3cret"
                    c.FWrUpdate.Checked = update
+                   c.LastUpload.Text = "1700000000"
                    c.WriteConfig.PerformClick()
                End Sub)
         App.WaitReply(Function() c.WriteConfig)
@@ -103,10 +112,11 @@ Public Class DataEndpointsTests
                    c.FTPUser.Text = ""
                    c.FTPPass.Text = ""
                    c.FWrUpdate.Checked = Not update
+                   c.LastUpload.Text = ""
                    c.ReadConfig.PerformClick()
                End Sub)
         App.WaitReply(Function() c.ReadConfig)
-        Assert.Equal({mode, "ftp.example.org", "logger", "s3cret"}, App.Ui(Function() {c.CloudMode.Text, c.FTPServer.Text.Trim(), c.FTPUser.Text.Trim(), c.FTPPass.Text.Trim()}))
+        Assert.Equal({mode, "ftp.example.org", "logger", "s3cret", "1700000000"}, App.Ui(Function() {c.CloudMode.Text, c.FTPServer.Text.Trim(), c.FTPUser.Text.Trim(), c.FTPPass.Text.Trim(), c.LastUpload.Text.Trim()}))
         Assert.Equal(update, App.Ui(Function() c.FWrUpdate.Checked))
 
         App.Ui(Sub() c.FTPtest.PerformClick())

@@ -89,9 +89,12 @@ Public Class DeviceConfigurationTests
         App.WaitUi(Function() w.LinkUpDown.Text = "Connected")
         App.Ui(Sub() w.WiFiSet1_SSID.Text = "field-net")
         App.Press(Function() w.WriteConfig)
-        App.Ui(Sub() w.WiFiSet1_SSID.Text = "")
-        App.Press(Function() w.ReadConfig)
-        Assert.Equal("field-net", App.Ui(Function() w.WiFiSet1_SSID.Text.Trim()))
+        ' Every read gets its reply, also when the one-second link-status poll ticks in between.
+        For i As Integer = 1 To 10
+            App.Ui(Sub() w.WiFiSet1_SSID.Text = "")
+            App.Press(Function() w.ReadConfig)
+            Assert.Equal("field-net", App.Ui(Function() w.WiFiSet1_SSID.Text.Trim()))
+        Next
     End Sub
 
     <Fact>

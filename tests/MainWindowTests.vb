@@ -13,11 +13,14 @@ Public Class MainWindowTests
     End Function
 
     <Fact>
-    Public Sub StartsWithTreeAndComPortPageAndKeepsThePortNumberAcrossAClose()
+    Public Sub StartsWithTreeAndComPortPageAndKeepsItsSettingsAcrossAClose()
+        Dim fw As String = Path.Combine(Path.GetTempPath(), "avi40up.bin")
         App.Ui(Sub()
                    App.Form.ComPortConfig.CloseCOMPorts()
                    App.Form.ComPortConfig.SerialPort.Text = "7"
                    App.Form.Config.COMPort = App.Form.ComPortConfig.SerialPort.Text
+                   App.Form.ComPortConfig.COMAutoCon.Checked = True
+                   App.Form.FWUpdate.FWFile.Text = fw
                    App.Form.Close()
                End Sub)
         App.WaitUntil(Function() File.ReadAllText(ConfigFile()).Contains("COMPort=""7"""), 10)
@@ -25,6 +28,10 @@ Public Class MainWindowTests
         App.Form.syslogwriter.Close()
 
         App.Start()
+        Dim autoReconnect As Boolean = App.Ui(Function() App.Form.ComPortConfig.COMAutoCon.Checked)
+        App.Ui(Sub() App.Form.ComPortConfig.COMAutoCon.Checked = False)
+        Assert.True(autoReconnect)
+        Assert.Equal(fw, App.Ui(Function() App.Form.FWUpdate.FWFile.Text))
         Assert.Equal("7", App.Ui(Function() App.Form.ComPortConfig.SerialPort.Text))
         Assert.Equal("COM-Port", App.Ui(Function() App.Form.TreeView.SelectedNode.Text))
         Assert.True(App.Ui(Function() App.Form.ComPortConfig.COMPortConfigPanel.Visible))
