@@ -53,16 +53,16 @@ Public Class ADCcontrol_c
 
             ' These entries match the 500 Hz, 1000 Hz and gain 128 codes that WriteConfig_Click
             ' and AviShowAnswerHandler handle.
-            Sampling.Items.Add("500 Hz")
-            Sampling.Items.Add("1000 Hz")
+            If Not Sampling.Items.Contains("500 Hz") Then Sampling.Items.Add("500 Hz")
+            If Not Sampling.Items.Contains("1000 Hz") Then Sampling.Items.Add("1000 Hz")
 
             Label4.Visible = False
             DiffSingle.Visible = False
 
-            Gain1.Items.Add("128")
-            Gain2.Items.Add("128")
-            Gain3.Items.Add("128")
-            Gain4.Items.Add("128")
+            If Not Gain1.Items.Contains("128") Then Gain1.Items.Add("128")
+            If Not Gain2.Items.Contains("128") Then Gain2.Items.Add("128")
+            If Not Gain3.Items.Contains("128") Then Gain3.Items.Add("128")
+            If Not Gain4.Items.Contains("128") Then Gain4.Items.Add("128")
 
         End If
 
@@ -652,7 +652,7 @@ Public Class ADCcontrol_c
 
             Try
                 ' Maps the gain text to its exponent: 1 gives 0 and 128 gives 7. If CInt throws,
-                ' value16 keeps the value it held before, and that value is still written.
+                ' gain 1 (exponent 0) is shown and written.
                 value16 = CInt(Gain1.Text)
 
                 Select Case value16
@@ -673,10 +673,12 @@ Public Class ADCcontrol_c
                     Case 128
                         value16 = 7
                     Case Else
-                        value16 = 1
+                        value16 = 0
                         Gain1.Text = "1"
                 End Select
             Catch ex As Exception
+                value16 = 0
+                Gain1.Text = "1"
 
             End Try
             Array.ConstrainedCopy(BitConverter.GetBytes(value16), 0, ret.command.Data, ret.n, 2) : ret.n += 2
@@ -703,10 +705,12 @@ Public Class ADCcontrol_c
                     Case 128
                         value16 = 7
                     Case Else
-                        value16 = 1
+                        value16 = 0
                         Gain2.Text = "1"
                 End Select
             Catch ex As Exception
+                value16 = 0
+                Gain2.Text = "1"
 
             End Try
             Array.ConstrainedCopy(BitConverter.GetBytes(value16), 0, ret.command.Data, ret.n, 2) : ret.n += 2
@@ -733,10 +737,12 @@ Public Class ADCcontrol_c
                     Case 128
                         value16 = 7
                     Case Else
-                        value16 = 1
+                        value16 = 0
                         Gain3.Text = "1"
                 End Select
             Catch ex As Exception
+                value16 = 0
+                Gain3.Text = "1"
 
             End Try
             Array.ConstrainedCopy(BitConverter.GetBytes(value16), 0, ret.command.Data, ret.n, 2) : ret.n += 2
@@ -763,10 +769,12 @@ Public Class ADCcontrol_c
                     Case 128
                         value16 = 7
                     Case Else
-                        value16 = 1
+                        value16 = 0
                         Gain4.Text = "1"
                 End Select
             Catch ex As Exception
+                value16 = 0
+                Gain4.Text = "1"
 
             End Try
             Array.ConstrainedCopy(BitConverter.GetBytes(value16), 0, ret.command.Data, ret.n, 2) : ret.n += 2
