@@ -562,7 +562,7 @@ Public Class AnalogGeneric
             SendCMD.n += 2
             If _form1.GeneralSetting.TreeNodeCode = &HA00B Then
                 ' Implicit string-to-Single conversion. Text that is not a number throws, the
-                ' Catch below swallows it, and no command is sent. The same holds for Offset,
+                ' Catch below reports it, and no command is sent. The same holds for Offset,
                 ' Slope and Slope2.
                 Value = Offset2.Text
                 Array.ConstrainedCopy(BitConverter.GetBytes(Value), 0, SendCMD.command.Data, SendCMD.n, 4)
@@ -605,6 +605,8 @@ Public Class AnalogGeneric
             ' Yellow marks a write in flight. The answer handler resets it to transparent.
             WriteConfig.BackColor() = Color.Yellow
         Catch ex As Exception
+            TimerGUI.Enabled() = False
+            MessageBox.Show("Write config failed: " & ex.Message, "Write Config", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
 
