@@ -547,10 +547,9 @@ Public Class CAN_1_c
                     intvalue = intvalue.Replace(Chr(160), "")
                     intvalue = intvalue.Replace(" ", "")
 
-                    ' Collect time is parsed as Int16, so text above 32767 or non-numeric text
-                    ' throws, and the inner Catch skips this field: tmp.n does not advance and the
-                    ' filter bytes move up two bytes. Other input is capped at 10000.
-                    ConvShort = Convert.ToInt16(intvalue) 'conv time
+                    ' Collect time is clamped to 0..10000. Non-numeric text throws, and the inner
+                    ' Catch passes it on to the outer Catch, which drops the whole write.
+                    ConvShort = CUShort(Math.Min(Math.Max(Convert.ToInt64(intvalue), 0L), 10000L)) 'conv time
                     If ConvShort > 10000 Then ConvShort = 10000
                     If ConvShort < 0 Then ConvShort = 0
 
@@ -559,7 +558,7 @@ Public Class CAN_1_c
                     ' order the read handler decodes at offsets 8, 12, 14, 16, 18, 19, 20 and 24.
                     tmp.n += _form1.ComPortConfig.SetInt16(tmp.command, ConvShort, tmp.n)
                 Catch ex As Exception
-
+                    Throw
                 End Try
 
                 ' CAN filter mode: Single IDs, Range, or Off
@@ -625,7 +624,9 @@ Public Class CAN_1_c
             WriteConfig.BackColor = Color.Yellow
 
         Catch ex As Exception
-
+            TimerGUI.Enabled = False
+            WriteConfig.BackColor = Color.Transparent
+            MessageBox.Show("Invalid value: " & ex.Message)
         End Try
 
 
