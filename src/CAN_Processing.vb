@@ -81,6 +81,7 @@ Public Class CAN_Processing
         Dim b As Byte
         Dim u16 As UInt16
         Dim [double] As Double
+        Dim knownLayout As Boolean = True
 
         If IsNothing(localCMD.Data) Then
             Return -1
@@ -96,6 +97,7 @@ Public Class CAN_Processing
                 headline.Text = "Please update this PC Software." & vbCrLf & "Can not read/write this configuration"
                 headline.ForeColor = Color.Red
                 WriteConfig.Enabled = False
+                knownLayout = False
             End If
 
             [double] = BitConverter.ToUInt16(CMD.Data, 8) 'Storage endpoint of CAN0
@@ -194,7 +196,7 @@ Public Class CAN_Processing
         TimerGUI.Enabled = False
         ReadConfig.BackColor = Color.Transparent
         WriteConfig.BackColor = Color.Transparent
-        WriteConfig.Enabled = True
+        WriteConfig.Enabled = knownLayout
         Return CMD
 
 
