@@ -51,9 +51,10 @@ Public Class DeviceControl_c
             Label6.Text = "Sets all statistics counter to zero"
         End If
         If _form1.FW_connected_device <= 2.64 Then
-            ' There is no else branch, so Button3 keeps whatever state it already had when the
-            ' firmware is above 2.64.
+            ' Binary backup is off for firmware 2.64 or older and on for anything newer.
             Button3.Enabled = False
+        Else
+            Button3.Enabled = True
         End If
     End Sub
     Private Sub SysLog_Save_Click(sender As Object, e As EventArgs) Handles DefaultConfiguration.Click
