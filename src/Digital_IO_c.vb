@@ -153,8 +153,11 @@ Public Class Digital_IO_c
 
             ' Channel 1
             Select Case CMD.Data(10)
-                ' Codes 6 and 7 (Flash), which the write path sends, are not decoded here and fall
-                ' to Case Else, showing "Off".
+                ' Codes 6 and 7 (Flash), which the write path sends, are decoded here as well.
+                Case 6 ' (00 010 0 10) :
+                    Mode1.Text = "Flash: On"
+                Case 7 ' (00 010 0 11) :
+                    Mode1.Text = "Flash: Off"
                 Case 0 ' (00 001 0 00) :
                     Mode1.Text = "Off"
                 Case 1 ' (00 001 0 01) :
@@ -177,6 +180,10 @@ Public Class Digital_IO_c
 
             ' Channel 2
             Select Case CMD.Data(11)
+                Case 6 ' (00 010 0 10) :
+                    Mode2.Text = "Flash: On"
+                Case 7 ' (00 010 0 11) :
+                    Mode2.Text = "Flash: Off"
                 Case 0 ' (00 001 0 00) :
                     Mode2.Text = "Off"
                 Case 1 ' (00 001 0 01) :
@@ -199,6 +206,10 @@ Public Class Digital_IO_c
 
             ' Channel 3
             Select Case CMD.Data(12)
+                Case 6 ' (00 010 0 10) :
+                    Mode3.Text = "Flash: On"
+                Case 7 ' (00 010 0 11) :
+                    Mode3.Text = "Flash: Off"
                 Case 0 ' (00 001 0 00) :
                     Mode3.Text = "Off"
                 Case 1 ' (00 001 0 01) :
@@ -221,6 +232,10 @@ Public Class Digital_IO_c
 
             ' Channel 4
             Select Case CMD.Data(13)
+                Case 6 ' (00 010 0 10) :
+                    Mode4.Text = "Flash: On"
+                Case 7 ' (00 010 0 11) :
+                    Mode4.Text = "Flash: Off"
                 Case 0 ' (00 001 0 00) :
                     Mode4.Text = "Off"
                 Case 1 ' (00 001 0 01) :
@@ -480,9 +495,9 @@ Public Class Digital_IO_c
             ' read.
             OverwriteSum = False
             Try
-                ' The text goes through CInt, so only 0 to 2147483647 is kept. Negative, larger or
+                ' The text goes through CUInt, so only 0 to 4294967295 is kept. Negative, larger or
                 ' non-numeric input is sent as 0 and the box is reset to "0".
-                temp32 = CInt(Sum1.Text)
+                temp32 = CUInt(Sum1.Text)
             Catch ex As Exception
                 temp32 = 0
                 Sum1.Text = "0"
@@ -496,7 +511,7 @@ Public Class Digital_IO_c
 
 
             Try
-                temp32 = CInt(Sum2.Text)
+                temp32 = CUInt(Sum2.Text)
             Catch ex As Exception
                 temp32 = 0
                 Sum2.Text = "0"
@@ -506,7 +521,7 @@ Public Class Digital_IO_c
                                   cmd_return.command.Data, 28, 4) : cmd_return.n += 4
 
             Try
-                temp32 = CInt(Sum3.Text)
+                temp32 = CUInt(Sum3.Text)
             Catch ex As Exception
                 temp32 = 0
                 Sum3.Text = "0"
@@ -516,7 +531,7 @@ Public Class Digital_IO_c
                                   cmd_return.command.Data, 32, 4) : cmd_return.n += 4
 
             Try
-                temp32 = CInt(Sum4.Text)
+                temp32 = CUInt(Sum4.Text)
             Catch ex As Exception
                 temp32 = 0
                 Sum4.Text = "0"
