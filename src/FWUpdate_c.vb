@@ -60,8 +60,8 @@ Public Class FWUpdate_c
             FWVerify.BackColor = Color.Transparent
             DoUpdate.Enabled = True
             FWUpload.BackColor = Color.Yellow
-            Application.DoEvents()
             FWUpload_running = True
+            Application.DoEvents()
             'check file size
             myFileInfo = New FileInfo(FWFile.Text)
             myFileStream = myFileInfo.OpenRead()
@@ -73,6 +73,7 @@ Public Class FWUpdate_c
                 Application.DoEvents()
                 System.Threading.Thread.Sleep(500)
                 FWUpload.BackColor = Color.Transparent
+                myFileStream.Close()
                 FWUpload_running = False
                 Return
             Else
@@ -141,12 +142,14 @@ Public Class FWUpdate_c
                         Application.DoEvents()
                         System.Threading.Thread.Sleep(500)
                         FWUpload.BackColor = Color.Transparent
+                        myFileStream.Close()
                         FWUpload_running = False
                         Return
                     End If
                 End If
             End While
         Catch ex As Exception
+            If myFileStream IsNot Nothing Then myFileStream.Close()
             FWUpload.BackColor = Color.Red
             Application.DoEvents()
             System.Threading.Thread.Sleep(500)
@@ -154,6 +157,7 @@ Public Class FWUpdate_c
             FWUpload_running = False
             Return
         End Try
+        myFileStream.Close()
         FWUpload.BackColor = Color.LightGreen
         Application.DoEvents()
         System.Threading.Thread.Sleep(500)
@@ -202,6 +206,8 @@ Public Class FWUpdate_c
                 Application.DoEvents()
                 System.Threading.Thread.Sleep(500)
                 FWVerify.BackColor = Color.Transparent
+                myFileStream.Close()
+                FWVerify_running = False
                 Return
             Else
                 flen = myFileInfo.Length
@@ -268,6 +274,7 @@ Public Class FWUpdate_c
                             Application.DoEvents()
                             System.Threading.Thread.Sleep(500)
                             FWVerify.BackColor = Color.Transparent
+                            myFileStream.Close()
                             FWVerify_running = False
                             Return
                         End If
@@ -291,6 +298,7 @@ Public Class FWUpdate_c
                     Application.DoEvents()
                     System.Threading.Thread.Sleep(500)
                     FWVerify.BackColor = Color.Transparent
+                    myFileStream.Close()
                     FWVerify_running = False
                     Return
                 End If
@@ -298,6 +306,7 @@ Public Class FWUpdate_c
                 returnCMD.Status = COMPortConfig_c.bCMDStatus_e.Empty
             End While
         Catch ex As Exception
+            If myFileStream IsNot Nothing Then myFileStream.Close()
             FWVerify.BackColor = Color.Red
             Application.DoEvents()
             System.Threading.Thread.Sleep(500)
@@ -306,6 +315,7 @@ Public Class FWUpdate_c
             Return
         End Try
 
+        myFileStream.Close()
         FWVerify.BackColor = Color.LightGreen
         Application.DoEvents()
         System.Threading.Thread.Sleep(500)
@@ -328,6 +338,7 @@ Public Class FWUpdate_c
         sendCMD.Length = 1
         sendCMD.Data(0) = Form1.ComPortConfig.CMD_Write
         sendCMD.CRC = 0
+        returnCMD.Status = COMPortConfig_c.bCMDStatus_e.Empty
         returnCMD_l = Form1.ComPortConfig.SendCommand(sendCMD)
 
         n = 4000
@@ -480,9 +491,12 @@ Public Class FWUpdate_c
 
     ''' <summary>
     ''' This also fires on MouseLeave, so the file is reopened and parsed each time the pointer
-    ''' leaves the box.
+    ''' leaves the box while no upload or verify runs.
     ''' </summary>
     Private Sub FWFile_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FWFile.Leave, FWFile.MouseLeave
+        If FWUpload_running Or FWVerify_running Then
+            Return
+        End If
         CheckFWFile(FWFile.Text)
     End Sub
 
