@@ -34,6 +34,7 @@ Public Class Form1
     Public CANGeneric As CAN_Processing
 
     Public ShellOutText As String = ""
+    Private ReadOnly ShellOutLock As New Object
     ''' <summary>
     ''' Writers set this flag and ShellTimerTick clears it, so output can arrive at any rate while
     ''' the text box redraws only on timer ticks.
@@ -482,6 +483,8 @@ Public Class Form1
     ''' Docks the COM-Port page and runs OpenBT1's Click handler as if the button had been pressed.
     ''' </summary>
     Private Sub COMLabel_Click(sender As Object, e As EventArgs) Handles COMLabel.Click
+        Dim nodes() As TreeNode = Me.TreeView.Nodes.Find("COM-Port", True)
+        Me.TreeView.SelectedNode = nodes(0)
         ComPortConfig.Dock = DockStyle.Fill
         Me.Controls.Add(ComPortConfig)
         ComPortConfig.COMPortConfigPanel.Location = DefaultPanel.Location
@@ -497,7 +500,7 @@ Public Class Form1
         Dim n As Integer, k As Integer
         Dim ascii As New System.Text.ASCIIEncoding()
         Dim text As String = ""
-        SyncLock ShellOutText
+        SyncLock ShellOutLock
             For n = 0 To array.Length - 1
                 ' NUL bytes are turned into spaces so they do not end up as control characters in
                 ' the pane text or the log file.
@@ -517,15 +520,16 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' ShellOutText is extended before the file write is tried. If the writer is missing or fails,
-    ''' the line still sits in the pane buffer, but ShellTextNew stays unset, so it only shows once
-    ''' other output triggers a refresh.
+    ''' ShellOutText is extended and ShellTextNew set before the file write is tried, so the line
+    ''' is shown even if the writer is missing or fails.
     ''' </summary>
     Public Sub WriteShellOutLine(ByVal text As String)
         Try
-            ShellOutText = ShellOutText + text + Chr(13) + Chr(10)
-            syslogwriter.WriteLine(text)
+            SyncLock ShellOutLock
+                ShellOutText = ShellOutText + text + Chr(13) + Chr(10)
+            End SyncLock
             ShellTextNew = True
+            If IsNothing(syslogwriter) = False Then syslogwriter.WriteLine(text)
         Catch ex As Exception
 
         End Try
@@ -535,7 +539,7 @@ Public Class Form1
         Dim killed As Boolean = False
         If ShellTextNew = True Then
             ShellTextNew = False
-            SyncLock ShellOutText
+            SyncLock ShellOutLock
                 ' Only the newest 5000 characters are kept; for example, a 5200-character buffer
                 ' loses its first 200.
                 If ShellOutText.Length > 5000 Then ShellOutText = ShellOutText.Substring(ShellOutText.Length - 5000, 5000)
@@ -682,7 +686,7 @@ Public Class Form1
                 location = Application.LocalUserAppDataPath + "\tallavo0_logout.txt"
                 ' The writer keeps the file open, so it is closed before the delete. A new writer
                 ' on the same path then starts a fresh file.
-                syslogwriter.Close()
+                If IsNothing(syslogwriter) = False Then syslogwriter.Close()
                 My.Computer.FileSystem.DeleteFile(location)
                 syslogwriter = New StreamWriter(location, True)
                 syslogwriter.WriteLine("")
@@ -712,5 +716,6 @@ Public Class Form1
         Config.COMAutoCon = ComPortConfig.COMAutoCon.Checked
         Config.FWUpdateFile = FWUpdate.FWFile.Text
         XML_Config.XMLWriter_Config(Config)
+        If IsNothing(syslogwriter) = False Then syslogwriter.Close()
     End Sub
 End Class
