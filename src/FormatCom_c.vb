@@ -19,10 +19,10 @@ Public Class FormatCom_c
         Dim rval As return_s = inval
         Try
             rval.text = "8"
-            tmp = Val(Substr(0)) : rval.text = rval.text & tmp.ToString("X2")
-            tmp = Val(Substr(1)) : rval.text = rval.text & tmp.ToString("X2")
-            tmp = Val(Substr(2)) : rval.text = rval.text & tmp.ToString("X2")
-            tmp = Val(Substr(3)) : rval.text = rval.text & tmp.ToString("X2")
+            tmp = Math.Min(Val(Substr(0)), 255) : rval.text = rval.text & tmp.ToString("X2")
+            tmp = Math.Min(Val(Substr(1)), 255) : rval.text = rval.text & tmp.ToString("X2")
+            tmp = Math.Min(Val(Substr(2)), 255) : rval.text = rval.text & tmp.ToString("X2")
+            tmp = Math.Min(Val(Substr(3)), 255) : rval.text = rval.text & tmp.ToString("X2")
         Catch ex As Exception
             '// default
             rval.text = "8"
@@ -130,12 +130,12 @@ Public Class FormatCom_c
         Dim tmp As String = ""
         Dim i As Integer
 
-        If (pos.command.Data(rval.n) = Val("S")) Then
+        If (pos.command.Data(rval.n) = Asc("S")) Then
             rval.n += 1
             For i = rval.n To rval.n + 32
                 If (pos.command.Data(i) = 0) Then Exit For
             Next
-            rval.n = i
+            rval.n = i + 1
             Return rval
         End If
         ' The prefix digit is the count of characters that follow, so n moves past the prefix and
@@ -250,7 +250,7 @@ Public Class FormatCom_c
         If (rval.text.Length < 32) Then
 
             For Each c As Char In rval.text
-                rval.command.Data(i) = Asc(c) : rval.n += 1
+                rval.command.Data(rval.n) = Asc(c) : rval.n += 1
             Next
         Else
 
