@@ -242,7 +242,6 @@ Public Class GlobalHWSetting_c
 
                     MotionSenseExt.Checked = CMD.Data(24)
                     If _form1.FW_connected_device < 2.45 Then
-                        MotionSenseExt.Checked = False
                         PT1BB.Checked = False
                     Else
                         RS232_3.Checked = CMD.Data(25)
@@ -303,7 +302,7 @@ Public Class GlobalHWSetting_c
         ' Always removed, whatever the device reports.
         modify_tree("Digital I/O", "Data Processing", False)
         modify_tree("4..20mA / 0..10V", "Interfaces", MA4_20.Checked Or V010.Checked)
-        modify_tree("Analog data (generic)", "Data Processing", ADConverter1.Checked Or MA4_20.Checked Or V010.Checked Or PT1BB.Checked)
+        modify_tree("Analog data (generic)", "Data Processing", ADConverter1.Checked Or ADConverter2.Checked Or ADS131MO4.Checked Or MA4_20.Checked Or V010.Checked Or PT1BB.Checked)
 
         If MotionSense.Checked Or MotionSenseExt.Checked Or ADS131MO4.Checked Then
             modify_tree("IMU Settings", "Interfaces", True)
