@@ -204,10 +204,10 @@ Public Class IP_Endpoint
 
             Try
                 ' Text that is not numeric, or above 65535 such as "70000", throws. The box then
-                ' shows "23", but 0 is sent.
+                ' shows "23", and 23 is sent.
                 VarShort = CInt(TargetPort1.Text)
             Catch ex As Exception
-                VarShort = 0
+                VarShort = 23
                 TargetPort1.Text = "23"
             End Try
             Array.ConstrainedCopy(BitConverter.GetBytes(VarShort), 0, ret.command.Data, ret.n, 2)
@@ -216,7 +216,7 @@ Public Class IP_Endpoint
             Try
                 VarShort = CInt(LocalPort1.Text)
             Catch ex As Exception
-                VarShort = 0
+                VarShort = 23
                 LocalPort1.Text = "23"
             End Try
             Array.ConstrainedCopy(BitConverter.GetBytes(VarShort), 0, ret.command.Data, ret.n, 2)
@@ -296,11 +296,12 @@ Public Class IP_Endpoint
             Case Else
 
         End Select
+        If TargetIP1.Enabled AndAlso Not IsValidAddress(TargetIP1.Text) Then WriteConfig.Enabled = False
     End Sub
 
     Private Sub TargetIP1_Leave(sender As Object, e As EventArgs) Handles TargetIP1.Leave
 
-        ' Selecting a protocol enables writing again, whatever this check found.
+        ' Selecting a protocol enables writing again only if the address is valid or unused.
         If IsValidAddress(TargetIP1.Text) Then
             WriteConfig.Enabled = True
             TargetIP1.BackColor = Color.White
