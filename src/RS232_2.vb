@@ -351,14 +351,14 @@ Public Class RS232_2
                 ComInterval = ComInterval.Replace(" ", "")
                 Dim double1 As Double = System.Convert.ToDouble(ComInterval)
                 ' Clamping keeps CShort from overflowing, since Short ends at 32767. For example,
-                ' "1.500" becomes 1500. If parsing fails, no interval bytes are written and n is
-                ' not advanced.
+                ' "1.500" becomes 1500. If parsing fails, the interval bytes stay 0 and n is
+                ' still advanced, so the end char keeps its slot.
                 If double1 > 30000 Then double1 = 30000
                 If double1 < 0 Then double1 = 0
                 Dim ComIntervalshort As Short = CShort(double1)
                 SentCMDArray.n += _form1.ComPortConfig.SetInt16(SentCMDArray.command, ComIntervalshort, SentCMDArray.n)
             Catch ex As Exception
-                ' Nothing
+                SentCMDArray.n += 2
             End Try
 
             If _form1.FW_connected_device < 2.22 Then
@@ -384,7 +384,8 @@ Public Class RS232_2
 
             WriteConfig.BackColor = System.Drawing.Color.Yellow
         Catch ex As Exception
-
+            TimerGUI.Enabled = False
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
