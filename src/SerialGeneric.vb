@@ -343,14 +343,16 @@ Public Class SerialGeneric
             ReDim n.flag(8)
 
             ' These two checks keep the file endpoint and the storage format of channel 1 either
-            ' both "Off" or both set. Setting FileEndpointA here can also copy "Off" into
-            ' FileEndpointB through its handler.
+            ' both "Off" or both set. FileEndpointB keeps its value when FileEndpointA is set
+            ' here.
             If (Me.FileEndpointA.Text = "Off") Then
                 Me.StorageFormatA.Text = "Off"
             End If
 
             If (Me.StorageFormatA.Text = "Off") Then
+                s = Me.FileEndpointB.Text
                 Me.FileEndpointA.Text = "Off"
+                Me.FileEndpointB.Text = s
             End If
 
 
@@ -604,9 +606,14 @@ Public Class SerialGeneric
             Me.FileEndpointB.Enabled = False
             Me.userdefprefix.Enabled = False
         Else
+            If Me.StorageFormatB.Text = "Merge 1+2 (Spy)" Then
+                Me.StorageFormatB.Text = Me.StorageFormatA.Text
+            End If
             ' The prefix positions are only editable for the "User defined prefix+ASCII" format.
             If Me.StorageFormatA.Text = "User defined prefix+ASCII" Then
                 Me.userdefprefix.Enabled = True
+                Me.FileEndpointA.Enabled = True
+                Me.FileEndpointB.Enabled = True
             Else
                 Me.userdefprefix.Enabled = False
                 Me.FileEndpointA.Enabled = True
