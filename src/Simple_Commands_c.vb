@@ -194,9 +194,8 @@ Public Class Simple_Commands_c
                 ' as "2.05" and add 0.05.
                 Form1.FW_connected_device += series / 100
                 ' Bytes 14 to 29 are read as the wireless version text and bytes 30 to 35 as the
-                ' MAC. Data too short for these indices throws into the Catch, leaving the
-                ' firmware fields already set.
-                If CMD.Data.Length > 16 Then
+                ' MAC. Data too short for these indices shows both as "tbd" instead.
+                If CMD.Data.Length > 35 Then
                     _form1.GeneralSetting.WiFiVersionRead.Text = enc.GetString(CMD.Data, 14, 16)
                     _form1.WiFiSettings.WifiMac.Text = "Mac: " + CMD.Data(30).ToString("x2")
                     _form1.WiFiSettings.WifiMac.Text += ":" + CMD.Data(31).ToString("x2")
@@ -209,7 +208,7 @@ Public Class Simple_Commands_c
                     _form1.WiFiSettings.WifiMac.Text = "Mac: tbd"
                 End If
 
-                If CMD.Data.Length < 38 Then
+                If CMD.Data.Length < 40 Then
                     _form1.ComPortConfig.ConfigPasscode.Visible = False
                     _form1.ComPortConfig.CheckBox1.Checked = False
                     _form1.ComPortConfig.CheckBox1.Visible = False
