@@ -26,7 +26,7 @@ Public Class USBstick
     End Sub
 
     Public Sub FormSelected()
-        ' Expert controls are only disabled here; nothing in this method enables them again.
+        ' Expert controls are disabled here for older firmware and enabled again otherwise.
         If _form1.FW_connected_device <= 2.5 Then
             ' firmware handles messages for lower version
             Label13.Text = "To enable more settings, upgrade to " & vbCrLf & "device firmware 2.51 or higher"
@@ -39,8 +39,12 @@ Public Class USBstick
             FastMount.Enabled = False
             FastMount.Checked = False
         Else
-
-
+            Label13.Visible = False
+            Label14.Enabled = True
+            Label10.Enabled = True
+            FSsynctime.Enabled = True
+            Label11.Enabled = True
+            FastMount.Enabled = True
         End If
 
         ' For firmware 2.01 or lower both checks pass, so this message replaces the 2.51 one set
@@ -411,10 +415,11 @@ Public Class USBstick
                 Array.ConstrainedCopy(BitConverter.GetBytes(CType(syncms, UInt16)), 0, ret.command.Data, ret.n, 2)
                 'increment array counter
             Catch ex As Exception
-
+                TimerGUI.Enabled = False
+                MessageBox.Show(ex.Message)
+                Exit Sub
             End Try
-            ' This advance sits outside the inner Try, so unparseable input still gives a full
-            ' frame. The two sync bytes stay zero and Length is still 215 (208 + 2 + 2 + 1 + 2).
+            ' This advance sits outside the inner Try. Length is 215 (208 + 2 + 2 + 1 + 2).
             ret.n = ret.n + 2
             'store length to sent and then send command (completing other fields first if necessary)
             ' add the check varible
