@@ -435,7 +435,7 @@ Public Class _4_20ma
 
             Try
                 ' Gains are sent as exponents 0–6, so gain 16 is sent as 4. If the text does not
-                ' convert, the catch leaves dataUInt16 holding the previous field's value.
+                ' convert, the catch sends exponent 0 and shows gain 1.
                 dataUInt16 = CInt(Gain1.Text)
                 If dataUInt16 = 1 Or dataUInt16 = 2 Or dataUInt16 = 4 Or dataUInt16 = 8 Or dataUInt16 = 16 Or dataUInt16 = 32 Or dataUInt16 = 64 Then
                     Select Case dataUInt16
@@ -458,10 +458,12 @@ Public Class _4_20ma
                     End Select
 
                 Else
-                    dataUInt16 = 1
+                    dataUInt16 = 0
                     Gain1.Text = "1"
                 End If
             Catch exception As Exception
+                dataUInt16 = 0
+                Gain1.Text = "1"
             End Try
 
             System.Array.ConstrainedCopy(BitConverter.GetBytes(dataUInt16), 0, ret.command.Data, ret.n, 2)
@@ -490,10 +492,12 @@ Public Class _4_20ma
                     End Select
 
                 Else
-                    dataUInt16 = 1
+                    dataUInt16 = 0
                     Gain2.Text = "1"
                 End If
             Catch exception As Exception
+                dataUInt16 = 0
+                Gain2.Text = "1"
             End Try
 
 
@@ -523,10 +527,12 @@ Public Class _4_20ma
                     End Select
 
                 Else
-                    dataUInt16 = 1
+                    dataUInt16 = 0
                     Gain3.Text = "1"
                 End If
             Catch exception As Exception
+                dataUInt16 = 0
+                Gain3.Text = "1"
             End Try
             System.Array.ConstrainedCopy(BitConverter.GetBytes(dataUInt16), 0, ret.command.Data, ret.n, 2)
             ret.n += 2
@@ -554,10 +560,12 @@ Public Class _4_20ma
                     End Select
 
                 Else
-                    dataUInt16 = 1
+                    dataUInt16 = 0
                     Gain4.Text = "1"
                 End If
             Catch exception As Exception
+                dataUInt16 = 0
+                Gain4.Text = "1"
             End Try
             System.Array.ConstrainedCopy(BitConverter.GetBytes(dataUInt16), 0, ret.command.Data, ret.n, 2)
             ret.n += 2
