@@ -81,8 +81,9 @@ Public Class c_XML_Config_rw
 
         Dim UTF = New UnicodeEncoding()
         '' ***** XML-File Configuration maintenance: Create new Text-File <<Filename>>.xml *****
+        Dim XMLWriter As XmlTextWriter = Nothing
         Try
-            Dim XMLWriter As XmlTextWriter = New XmlTextWriter(FileName, UTF)
+            XMLWriter = New XmlTextWriter(FileName, UTF)
             With XMLWriter
                 .Formatting = Formatting.Indented
                 .Indentation = 4
@@ -94,9 +95,9 @@ Public Class c_XML_Config_rw
                 .WriteAttributeString("FILE", "1.0")
                 ' The reader checks neither VERSION attribute, so any value is accepted.
                 .WriteAttributeString("PROGRAM", Form1.Label3.Text)
-                ' "hh" is the 12-hour clock without AM/PM, so 14:05 is written as 02:05. The "/"
+                ' "HH" is the 24-hour clock, so 14:05 is written as 14:05. The "/"
                 ' is replaced by the current culture's date separator.
-                .WriteAttributeString("DateTime", DateTime.Now.ToString("yyyy/MM/dd, hh:mm:ss"))
+                .WriteAttributeString("DateTime", DateTime.Now.ToString("yyyy/MM/dd, HH:mm:ss"))
                 .WriteEndElement()
 
                 ' Element names must match the Case labels in XMLReader_UserConfig exactly,
@@ -126,6 +127,9 @@ Public Class c_XML_Config_rw
                 .Close()
             End With
         Catch e As Exception
+            MessageBox.Show(e.Message)
+        Finally
+            If XMLWriter IsNot Nothing Then XMLWriter.Close()
         End Try
 
     End Sub
@@ -168,6 +172,7 @@ Public Class c_XML_Config_rw
         ' The result is the implicit XMLReader_Config variable. On any error the fields filled so
         ' far are returned, and fields absent from the file keep their defaults (Nothing or
         ' False).
+        Dim xmlReader As System.Xml.XmlReader = Nothing
         Try
             ' This is set before any file access, so the path is shown even when reading fails.
             Form1.About.ConfigPath.Text = Application.LocalUserAppDataPath & "\tallavo0_config.xml"
@@ -182,7 +187,7 @@ Public Class c_XML_Config_rw
                 XMLWriter_Config(XMLReader_Config)
             End If
 
-            Dim xmlReader As System.Xml.XmlReader = New System.Xml.XmlTextReader(Application.LocalUserAppDataPath & "\tallavo0_config.xml")
+            xmlReader = New System.Xml.XmlTextReader(Application.LocalUserAppDataPath & "\tallavo0_config.xml")
             With xmlReader
                 ' Parse the file and display each of the nodes.
                 While .Read()
@@ -236,6 +241,8 @@ Public Class c_XML_Config_rw
             Exit Function
 
         Catch
+        Finally
+            If xmlReader IsNot Nothing Then xmlReader.Close()
         End Try
 
 
@@ -290,11 +297,12 @@ Public Class c_XML_Config_rw
         USBstick_CMD.Status = COMPortConfig_c.bCMDStatus_e.Failure
         CloudSettingsCMD.Status = COMPortConfig_c.bCMDStatus_e.Failure
 
+        Dim xmlReader As System.Xml.XmlReader = Nothing
         Try
             If Not (System.IO.File.Exists(Filename)) Then
                 Return False
             End If
-            Dim xmlReader As System.Xml.XmlReader = New System.Xml.XmlTextReader(Filename)
+            xmlReader = New System.Xml.XmlTextReader(Filename)
             With xmlReader
                 ' Parse the file and display each of the nodes.
                 While .Read()
@@ -364,10 +372,12 @@ Public Class c_XML_Config_rw
                 .Close()
             End With
         Catch
+            Return False
+        Finally
+            If xmlReader IsNot Nothing Then xmlReader.Close()
         End Try
 
-        ' A read error only ends parsing. Blocks read before it are still sent, and the function
-        ' returns True; it returns False only when the file does not exist.
+        ' A read error ends parsing, sends no block and returns False, as does a missing file.
         Dim count As Integer
         count = 0
         ' Blocks go to the device in this order, the same order XMLWriter_UserConfig writes them.
@@ -481,6 +491,7 @@ Public Class c_XML_Config_rw
         'Open a writer to write the data.
         Dim WriteFileBinaryHEX As New BinaryWriter(FS)
 
+        Try
         Dim temp As Single
         ' Add in the version of the file /program
         Dim StoreBinaryCMH5() As Byte = {1, 0, 0, 0}
@@ -489,10 +500,10 @@ Public Class c_XML_Config_rw
         ' here, then 0.5 * 100 - 0.5 = 49.5 rounds to 50, so the header is 1, 0, 2, 50. The first
         ' two bytes are always 1 and 0. Both parts must lie in 0..255, since assigning a Single
         ' outside that range to a Byte raises an overflow.
-        temp = Math.Round(FW_connected_device - 0.5)
+        temp = Math.Round(FW_connected_device - 0.5, MidpointRounding.AwayFromZero)
         StoreBinaryCMH5(2) = temp
         temp = FW_connected_device - temp
-        temp = Math.Round(temp * 100 - 0.5)
+        temp = Math.Round(temp * 100 - 0.5, MidpointRounding.AwayFromZero)
         StoreBinaryCMH5(3) = temp
         WriteFileBinaryHEX.Write(StoreBinaryCMH5, 0, 4)
 
@@ -536,9 +547,11 @@ Public Class c_XML_Config_rw
         WriteFileBinaryHEX.Write(temp2, 1, 1)
         WriteFileBinaryHEX.Write(temp2, 0, 1)
 
+        Finally
         'Close the writer and the file.
         WriteFileBinaryHEX.Close()
         FS.Close()
+        End Try
 
 
 
