@@ -492,13 +492,14 @@ Public Class CAN_2_c
                     StringConv = StringConv.Replace(",", "")        ' //10.500
                     StringConv = StringConv.Replace(Chr(160), "")   ' // space needs to be removed for conversion
                     StringConv = StringConv.Replace(Chr(32), "")
-                    RMA1 = Convert.ToInt16(StringConv)
+                    RMA1 = CUShort(Math.Min(Math.Max(Convert.ToInt64(StringConv), 0L), 10000L))
                     ' Caps the collect time at 10000 ms. For example, "12.000" is read as 12000
                     ' and sent as 10000.
                     If RMA1 > 10000 Then RMA1 = 10000
                     If RMA1 < 0 Then RMA1 = 0
                     return_val.n += _form1.ComPortConfig.SetInt16(return_val.command, RMA1, return_val.n)
                 Catch ex As Exception
+                    Throw
                 End Try
 
 
@@ -557,8 +558,9 @@ Public Class CAN_2_c
             ' Yellow marks a pending write. AviShowAnswerHandler resets it when an answer arrives.
             WriteConfig.BackColor = Color.Yellow
         Catch ex As Exception
-
-
+            TimerGUI.Enabled = False
+            WriteConfig.BackColor = Color.Transparent
+            MessageBox.Show("Invalid value: " & ex.Message)
         End Try
     End Sub
 
