@@ -81,6 +81,15 @@ Public Class DataEndpointsTests
         Assert.Equal("192.168.7.20", App.Ui(Function() n.TargetIP1.Text.Replace(" ", "")))
         Assert.Equal("5020", App.Ui(Function() n.TargetPort1.Text.Trim()))
         Assert.Equal("5021", App.Ui(Function() n.LocalPort1.Text.Trim()))
+        ' A port that is not a number is shown and sent as 23.
+        App.Ui(Sub()
+                   n.TargetPort1.Text = "abc"
+                   n.WriteConfig.PerformClick()
+               End Sub)
+        App.WaitReply(Function() n.WriteConfig)
+        App.Ui(Sub() n.TargetPort1.Text = "")
+        App.Press(Function() n.ReadConfig)
+        Assert.Equal("23", App.Ui(Function() n.TargetPort1.Text.Trim()))
 
         App.Ui(Sub()
                    n.TargetIP1.Text = "300.1.1"

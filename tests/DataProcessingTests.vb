@@ -45,6 +45,17 @@ Public Class DataProcessingTests
         RoundTrip(Function() s.ReadConfig, Function() s.WriteConfig,
                   Function() s.FileEndpointA, Function() s.StorageFormatA, Function() s.NetEndpointA, Function() s.Store1Pos1,
                   Function() s.FileEndpointB, Function() s.StorageFormatB)
+        ' Channel 1 switched off keeps channel 2's file.
+        App.Ui(Sub()
+                   s.FileEndpointA.Text = "Generic file (A)"
+                   s.FileEndpointB.Text = "Generic file (B)"
+                   s.StorageFormatA.Text = "Off"
+                   s.WriteConfig.PerformClick()
+               End Sub)
+        App.WaitReply(Function() s.WriteConfig)
+        App.Ui(Sub() s.FileEndpointB.Text = "")
+        App.Press(Function() s.ReadConfig)
+        Assert.Equal("Generic file (B)", App.Ui(Function() s.FileEndpointB.Text))
     End Sub
 
     <Fact>

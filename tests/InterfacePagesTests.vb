@@ -110,6 +110,16 @@ Public Class InterfacePagesTests
         Assert.Equal("Generic GPS", App.Ui(Function() r.ComboStream.Text))
         Assert.True(App.Ui(Function() r.LocalLoopBack.Checked))
         Assert.Equal("1200", App.Ui(Function() r.collecttime.Text))
+        ' An empty collect time goes out as 0, and the end char keeps its place.
+        App.Ui(Sub()
+                   r.collecttime.Text = ""
+                   r.endchar.Text = "0A"
+                   r.WriteConfig.PerformClick()
+               End Sub)
+        App.WaitReply(Function() r.WriteConfig)
+        App.Ui(Sub() r.endchar.Text = "")
+        App.Press(Function() r.ReadConfig)
+        Assert.Equal("0A", App.Ui(Function() r.endchar.Text))
     End Sub
 
     <Fact>
@@ -152,6 +162,17 @@ Public Class InterfacePagesTests
         App.Press(Function() c.ReadConfig)
         Assert.Equal("700", App.Ui(Function() c.collecttime.Text))
         Assert.Equal("Generic CAN", App.Ui(Function() c.ComboStream.Text))
+        ' A collect time above 32767 is capped, and the filter modes keep their places.
+        App.Ui(Sub()
+                   c.collecttime.Text = "40.000"
+                   c.FilterMode1.Text = "Range"
+                   c.WriteConfig.PerformClick()
+               End Sub)
+        App.WaitReply(Function() c.WriteConfig)
+        App.Ui(Sub() c.FilterMode1.Text = "Off")
+        App.Press(Function() c.ReadConfig)
+        Assert.Equal("10000", Digits(App.Ui(Function() c.collecttime.Text)))
+        Assert.Equal("Range", App.Ui(Function() c.FilterMode1.Text))
 
         App.WaitUi(Function() CLng(c.CAN1received.Text) > 10)
         App.Ui(Sub() c.ClearStats.PerformClick())
@@ -167,6 +188,7 @@ Public Class InterfacePagesTests
                    a.ComboStream.Text = "Generic IO"
                    a.Sampling.Text = "50 Hz"
                    a.Gain2.Text = "8"
+                   a.Gain3.Text = "3"
                    a.DiffSingle.Text = "All differential"
                    a.WriteConfig.PerformClick()
                End Sub)
@@ -175,12 +197,15 @@ Public Class InterfacePagesTests
                    a.ComboStream.Text = ""
                    a.Sampling.Text = ""
                    a.Gain2.Text = ""
+                   a.Gain3.Text = ""
                    a.DiffSingle.Text = ""
                End Sub)
         App.Press(Function() a.ReadConfig)
         Assert.Equal("Generic IO", App.Ui(Function() a.ComboStream.Text))
         Assert.Equal("50 Hz", App.Ui(Function() a.Sampling.Text))
         Assert.Equal("8", App.Ui(Function() a.Gain2.Text))
+        ' A gain that is not in the list goes out as gain 1, as the box then shows.
+        Assert.Equal("1", App.Ui(Function() a.Gain3.Text))
         Assert.Equal("All differential", App.Ui(Function() a.DiffSingle.Text))
 
         App.Ui(Sub() a.data_digits.Checked = True)
@@ -203,16 +228,19 @@ Public Class InterfacePagesTests
         App.Ui(Sub()
                    m.ComboStream.Text = target
                    m.Sampling.Text = rate
+                   m.Gain1.Text = "3"
                    m.WriteConfig.PerformClick()
                End Sub)
         App.WaitReply(Function() m.WriteConfig)
         App.Ui(Sub()
                    m.ComboStream.Text = ""
                    m.Sampling.Text = ""
+                   m.Gain1.Text = ""
                End Sub)
         App.Press(Function() m.ReadConfig)
         Assert.Equal(target, App.Ui(Function() m.ComboStream.Text))
         Assert.Equal(rate, App.Ui(Function() m.Sampling.Text))
+        Assert.Equal("1", App.Ui(Function() m.Gain1.Text))
 
         App.WaitUi(Function() m.ADC1.Text <> "" AndAlso CDbl(m.ADC1.Text) >= 8 AndAlso CDbl(m.ADC1.Text) <= 16)
         Dim first As String = App.Ui(Function() m.ADC1.Text)
