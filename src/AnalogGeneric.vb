@@ -726,7 +726,7 @@ Public Class AnalogGeneric
     ''' "1000" and "PT1" are the values the later steps look for: CalSlope needs slope "1000", and
     ''' TextBox_TextChanged enables CalClear only on "PT1".
     ''' </summary>
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles CalClear.Click
+    Private Sub CalClear_Click(sender As Object, e As EventArgs) Handles CalClear.Click
         Dim result = MessageBox.Show("Are you sure you want to reset the calibration values?" & vbNewLine & "OK = proceed, can't be undone" & vbNewLine & "Cancel = abbort", "Confirm changes", MessageBoxButtons.OKCancel, MessageBoxIcon.Question)
 
         If result = DialogResult.OK Then

@@ -641,7 +641,7 @@ Public Class CAN_1_c
 
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClearStats.Click
+    Private Sub ClearStats_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClearStats.Click
         ' The argument 255 is passed as given to the shared device control.
         Form1.DeviceControl.Clear_statistic_Counter(255)
     End Sub

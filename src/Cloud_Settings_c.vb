@@ -382,7 +382,7 @@ Public Class Cloud_Settings_c
         End Try
     End Function
 
-    Private Sub LastUpload_MaskInputRejected_1(sender As Object, e As MaskInputRejectedEventArgs) Handles LastUpload.MaskInputRejected
+    Private Sub LastUpload_MaskInputRejected(sender As Object, e As MaskInputRejectedEventArgs) Handles LastUpload.MaskInputRejected
 
     End Sub
 

@@ -57,7 +57,7 @@ Public Class DeviceControl_c
             Button3.Enabled = True
         End If
     End Sub
-    Private Sub SysLog_Save_Click(sender As Object, e As EventArgs) Handles DefaultConfiguration.Click
+    Private Sub DefaultConfiguration_Click(sender As Object, e As EventArgs) Handles DefaultConfiguration.Click
 
         Dim Receivedpacket As COMPortConfig_c.BinaryCMD_s
 
@@ -114,7 +114,7 @@ Public Class DeviceControl_c
 
     End Sub
 
-    Private Sub SysLog_Read_Click(sender As Object, e As EventArgs) Handles RebootDevice.Click
+    Private Sub RebootDevice_Click(sender As Object, e As EventArgs) Handles RebootDevice.Click
         Dim Receivedpacket As COMPortConfig_c.BinaryCMD_s
 
         Dim i As New System.Text.ASCIIEncoding
@@ -329,7 +329,7 @@ Public Class DeviceControl_c
         End If
     End Sub
 
-    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles ResetStats.Click
+    Private Sub ResetStats_Click(sender As Object, e As EventArgs) Handles ResetStats.Click
         ' The flag argument is not read by Clear_statistic_Counter.
         Clear_statistic_Counter(255)
     End Sub
@@ -527,7 +527,7 @@ Public Class DeviceControl_c
         AviShowAnswerHandler(received_stats_data)
     End Sub
 
-    Private Sub Button3_Click_1(sender As Object, e As EventArgs) Handles Button3.Click
+    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
         ' The same date-stamped default name as the XML backup, ending in " Configuration.bin".
         SaveFileDialog.FileName = DateTime.Now.ToString("yyyyMMdd") & " Configuration.bin"
         If SaveFileDialog.InitialDirectory = "" Then SaveFileDialog.InitialDirectory = "c:"

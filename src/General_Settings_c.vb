@@ -686,7 +686,7 @@ Public Class General_Settings_c
 
     End Sub
 
-    Private Sub Panel1_Paint(sender As Object, e As MouseEventArgs) Handles Panel1.MouseClick
+    Private Sub Panel1_MouseClick(sender As Object, e As MouseEventArgs) Handles Panel1.MouseClick
         ' Clicking Panel1 undoes the lock that the answer handler applies to protected devices.
         TreeView1.Visible = True
         ChangeProtect.Enabled = True

@@ -54,7 +54,7 @@ Public Class IXDETIXLogger_c
     ''' Runs on Leave. Only text that fails to parse is changed, reset to 500. Clamping to 0..999
     ''' takes effect when the settings are written.
     ''' </summary>
-    Private Sub TextBox1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles limit_lat.Leave
+    Private Sub limit_lat_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles limit_lat.Leave
         Dim TempValue As Double
         Try
             TempValue = Convert.ToDouble(limit_lat.Text)
@@ -1179,7 +1179,7 @@ Public Class IXDETIXLogger_c
         End If
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CalibrationDriveIn.Click
+    Private Sub CalibrationDriveIn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CalibrationDriveIn.Click
         CalibrationDriveIn.BackColor = Color.Yellow
         If _form1.ComPortConfig.SerialCOMPort.IsOpen Then
             Write_IXDETIX_xy_start(True)
@@ -1192,7 +1192,7 @@ Public Class IXDETIXLogger_c
     ''' <summary>
     ''' Confirm resets all six calibration buttons and then sends Write_IXDETIX_TiltStop.
     ''' </summary>
-    Private Sub Button1_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
         CalibrationDriveIn.BackColor = Color.Transparent
         CalibrationTilt.BackColor = Color.Transparent
         Button2.BackColor = Color.Transparent

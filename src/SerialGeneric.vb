@@ -643,7 +643,7 @@ Public Class SerialGeneric
         End If
     End Sub
 
-    Private Sub ComboBox2_SelectedIndexChanged(sender As Object, e As EventArgs) Handles Store1Pos2.SelectedIndexChanged
+    Private Sub Store1Pos2_SelectedIndexChanged(sender As Object, e As EventArgs) Handles Store1Pos2.SelectedIndexChanged
 
     End Sub
 End Class

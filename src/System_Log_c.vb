@@ -47,7 +47,7 @@ Public Class System_Log_c
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles SysLog_Read.Click
+    Private Sub SysLog_Read_Click(sender As Object, e As EventArgs) Handles SysLog_Read.Click
         ' The Static flag keeps its value across clicks. A click that arrives while Read_SysLog is
         ' still running is ignored.
         Static Dim rekursiv As Boolean = False
@@ -335,7 +335,7 @@ Public Class System_Log_c
     Private Sub System_Log_c_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         FormatCom = New FormatCom_c
     End Sub
-    Private Sub WiFiSet1_Save_Click(sender As Object, e As EventArgs) Handles SysLog_Save.Click
+    Private Sub SysLog_Save_Click(sender As Object, e As EventArgs) Handles SysLog_Save.Click
         Save1(Form1.ComPortConfig.CMD_Write)
     End Sub
 

@@ -360,7 +360,7 @@ Public Class WiFiSettings_c
         Return (0)
     End Function
 
-    Private Sub WiFiSet1_Save_Click(sender As System.Object, e As System.EventArgs) Handles WriteConfig.Click
+    Private Sub WriteConfig_Click(sender As System.Object, e As System.EventArgs) Handles WriteConfig.Click
         Write_WiFi1_Settings()
 
         ' The note asks the user to reboot the device for the written settings to take effect.
@@ -677,7 +677,7 @@ Public Class WiFiSettings_c
 
     End Function
 
-    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles ReadConfig.Click
+    Private Sub ReadConfig_Click(sender As System.Object, e As System.EventArgs) Handles ReadConfig.Click
         Read_WiFiSettings()
     End Sub
 
