@@ -69,7 +69,7 @@ Public Class AnalogGeneric
 
 
         'Change the behaviour for GPS readout
-        If _form1.GeneralSetting.TreeNodeCode = &HA00B Then
+        If _form1.GeneralSetting.TreeNodeCode = General_Settings_c.GlobalFct_40_Thies_1 Then
             'GPS readout options
             TextBox.Visible = False
             Label7.Visible = False
@@ -84,9 +84,8 @@ Public Class AnalogGeneric
             Slope2.Visible = True
         End If
 
-        ' &H4 + &HA000 is &HA004. The calibration buttons are hidden above for every node and
-        ' shown again only here.
-        If _form1.GeneralSetting.TreeNodeCode = &H4 + &HA000 Then
+        ' The calibration buttons are hidden above for every node and shown again only here.
+        If _form1.GeneralSetting.TreeNodeCode = General_Settings_c.GlobalFct_40_IXDETIX_Log Then
             'remove not needed options
             StorageFormat.Visible = False
             Label6.Visible = False
@@ -238,7 +237,7 @@ Public Class AnalogGeneric
             Case Else
                 NetworkStr.Text = "Off"
         End Select
-        If _form1.GeneralSetting.TreeNodeCode = &HA00B Then
+        If _form1.GeneralSetting.TreeNodeCode = General_Settings_c.GlobalFct_40_Thies_1 Then
             temp_offset = System.BitConverter.ToSingle(CMD.Data, 20)
             Offset2.Text = temp_offset.ToString
         Else
@@ -251,7 +250,7 @@ Public Class AnalogGeneric
         Offset.Text = temp_offset.ToString
         temp_slope = System.BitConverter.ToSingle(CMD.Data, 28)
         Slope.Text = temp_slope.ToString
-        If _form1.GeneralSetting.TreeNodeCode = &HA00B Then
+        If _form1.GeneralSetting.TreeNodeCode = General_Settings_c.GlobalFct_40_Thies_1 Then
             temp_offset = System.BitConverter.ToSingle(CMD.Data, 32)
             Slope2.Text = temp_offset.ToString
             'textbox
@@ -560,7 +559,7 @@ Public Class AnalogGeneric
             'Network format (2 Byte)
             Array.ConstrainedCopy(BitConverter.GetBytes(SetData), 0, SendCMD.command.Data, SendCMD.n, 2)
             SendCMD.n += 2
-            If _form1.GeneralSetting.TreeNodeCode = &HA00B Then
+            If _form1.GeneralSetting.TreeNodeCode = General_Settings_c.GlobalFct_40_Thies_1 Then
                 ' Implicit string-to-Single conversion. Text that is not a number throws, the
                 ' Catch below reports it, and no command is sent. The same holds for Offset,
                 ' Slope and Slope2.
@@ -586,7 +585,7 @@ Public Class AnalogGeneric
             Array.ConstrainedCopy(BitConverter.GetBytes(Value), 0, SendCMD.command.Data, SendCMD.n, 4)
             SendCMD.n += 4
 
-            If _form1.GeneralSetting.TreeNodeCode = &HA00B Then
+            If _form1.GeneralSetting.TreeNodeCode = General_Settings_c.GlobalFct_40_Thies_1 Then
                 Value = Slope2.Text
                 Array.ConstrainedCopy(BitConverter.GetBytes(Value), 0, SendCMD.command.Data, SendCMD.n, 4)
                 SendCMD.n += 4
@@ -657,7 +656,7 @@ Public Class AnalogGeneric
         Try
             ' Runs after the branches above, so node &HA004 keeps offset and unit text editable
             ' even for formats that disable them.
-            If _form1.GeneralSetting.TreeNodeCode = &H4 + &HA000 Then
+            If _form1.GeneralSetting.TreeNodeCode = General_Settings_c.GlobalFct_40_IXDETIX_Log Then
                 'allow changes
                 OffsetSlope.Enabled = True
                 OffsetSlope.Text = "R117 ADC"
@@ -694,7 +693,7 @@ Public Class AnalogGeneric
         End Select
         Try
             ' Applied after mAconversion, so this label wins over the one mAconversion sets.
-            If _form1.GeneralSetting.TreeNodeCode = &HA00B Then
+            If _form1.GeneralSetting.TreeNodeCode = General_Settings_c.GlobalFct_40_Thies_1 Then
                 OffsetSlope.Text = "Zeroing (Ch 3)" 'overwirtes former
             End If
         Catch ex As Exception

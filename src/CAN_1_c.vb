@@ -294,7 +294,7 @@ Public Class CAN_1_c
         End If
 
         'kommkabel?
-        If Form1.GeneralSetting.GlobalFctDevice = &HA009 Then
+        If Form1.GeneralSetting.GlobalFctDevice = General_Settings_c.GlobalFct_40_AU_HU Then
             ' Device code &HA009 replaces filter 1 with a single CAN ID switch held in Value11.
             Value11.Visible = True
             FilterMode1.Text = "CAN ID"
@@ -681,7 +681,7 @@ Public Class CAN_1_c
 
         ' Runs after the mode switch, so for device &HA009 this override wins over whatever mode
         ' was chosen. The combo is locked to "CAN ID".
-        If Form1.GeneralSetting.GlobalFctDevice = &HA009 Then
+        If Form1.GeneralSetting.GlobalFctDevice = General_Settings_c.GlobalFct_40_AU_HU Then
             FilterMode1.Text = "CAN ID"
             FilterMode1.Enabled = False
             Value11.Visible = True
