@@ -112,8 +112,7 @@ Public Class ADCcontrol_c
         ReDim CMD.Data(1)
         CMD.Header = Form1.ComPortConfig.CMD_Header
         CMD.Type = Form1.ComPortConfig.CMD_ADCvalues
-        ' 82 is ASCII "R"; WriteConfig_Click uses 87, "W".
-        CMD.RW = 82
+        CMD.RW = Form1.ComPortConfig.CMD_Read
         CMD.Length = 1
         CMD.Data(0) = Form1.ComPortConfig.CMD_Read
         CMD.CRC = 0
@@ -405,7 +404,7 @@ Public Class ADCcontrol_c
             ret.command.Type = Form1.ComPortConfig.CMD_ADCsettings
             ret.command.Length = 0
             ret.n = 0
-            ret.command.RW = 82
+            ret.command.RW = Form1.ComPortConfig.CMD_Read
             ret.n += 1
             ret.command.CRC = 0
             ret.command = Form1.ComPortConfig.SendCommand(ret.command)
@@ -586,7 +585,7 @@ Public Class ADCcontrol_c
             ret.command.Header = Form1.ComPortConfig.CMD_Header
             ret.command.Type = Form1.ComPortConfig.CMD_ADCsettings
             ret.command.Length = 44
-            ret.command.RW = 87
+            ret.command.RW = Form1.ComPortConfig.CMD_Write
             ret.n = 0
 
             ret.n += _form1.ComPortConfig.SetFingerPrint(ret.command)

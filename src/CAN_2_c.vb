@@ -56,8 +56,7 @@ Public Class CAN_2_c
             return_val.command.Type = Form1.ComPortConfig.CMD_CAN2settings
             return_val.command.Length = 0
             return_val.n = 0
-            ' 82 is ASCII "R". The write command uses 87, which is "W".
-            return_val.command.RW = 82
+            return_val.command.RW = Form1.ComPortConfig.CMD_Read
             return_val.n += 1
             return_val.command.CRC = 0
             return_val.command = Form1.ComPortConfig.SendCommand(return_val.command)
@@ -296,7 +295,7 @@ Public Class CAN_2_c
 
             ' Length is 40 for both versions, however many bytes are filled.
             return_val.command.Length = 40
-            return_val.command.RW = 87
+            return_val.command.RW = Form1.ComPortConfig.CMD_Write
             return_val.n = 0
 
             return_val.n += _form1.ComPortConfig.SetFingerPrint(return_val.command)

@@ -76,9 +76,7 @@ Public Class Cloud_Settings_c
             CMD.command.Length = 0
             CMD.n = 0
 
-            ' 82 and 87 are the ASCII codes of 'R' and 'W'. They select a read or a write of the
-            ' same command type.
-            CMD.command.RW = 82
+            CMD.command.RW = Form1.ComPortConfig.CMD_Read
             CMD.n += 1
             CMD.command.CRC = 0
             CMD.command = Form1.ComPortConfig.SendCommand(CMD.command)
@@ -101,7 +99,7 @@ Public Class Cloud_Settings_c
             CMD.command.Type = Form1.ComPortConfig.CMD_ForceFTP
             CMD.command.Length = 0
             CMD.n = 0
-            CMD.command.RW = 87
+            CMD.command.RW = Form1.ComPortConfig.CMD_Write
             CMD.n += 1
             CMD.command.CRC = 0
             CMD.command = Form1.ComPortConfig.SendCommand(CMD.command)
@@ -122,7 +120,7 @@ Public Class Cloud_Settings_c
             CMD.command.Type = Form1.ComPortConfig.CMD_ForceFTP
             CMD.command.Length = 0
             CMD.n = 0
-            CMD.command.RW = 82
+            CMD.command.RW = Form1.ComPortConfig.CMD_Read
             CMD.n += 1
             CMD.command.CRC = 0
             CMD.command = Form1.ComPortConfig.SendCommand(CMD.command)
@@ -320,7 +318,7 @@ Public Class Cloud_Settings_c
             CMD.command.Header = Form1.ComPortConfig.CMD_Header
             CMD.command.Type = Form1.ComPortConfig.CMD_CLOUDsettings
             CMD.command.Length = 250
-            CMD.command.RW = 87
+            CMD.command.RW = Form1.ComPortConfig.CMD_Write
             CMD.n = 0
 
             CMD.n += _form1.ComPortConfig.SetFingerPrint(CMD.command)

@@ -70,7 +70,7 @@ Public Class DeviceControl_c
         ' from this dialog.
         Select Case MsgBox("Are you sure you want to delete all custom configuration ?", MsgBoxStyle.YesNo, "?")
             Case MsgBoxResult.Yes
-                packet.Header = &HAA55
+                packet.Header = Form1.ComPortConfig.CMD_Header
                 packet.Type = Form1.ComPortConfig.CMD_DefaultConfig
                 packet.Length = 0
                 packet.CRC = 0
@@ -123,7 +123,7 @@ Public Class DeviceControl_c
         ' A one-element array, while the declared Length stays 0.
         packet.Data = New Byte(0) {}
 
-        packet.Header = &HAA55
+        packet.Header = Form1.ComPortConfig.CMD_Header
         packet.Type = Form1.ComPortConfig.CMD_Reboot
         packet.Length = 0
         packet.CRC = 0
@@ -385,7 +385,7 @@ Public Class DeviceControl_c
             MySendCmd1.flag = New Byte(8) {}
             MySendCmd1.command.Header = Form1.ComPortConfig.CMD_Header
             MySendCmd1.command.Type = Form1.ComPortConfig.CMD_statistics
-            MySendCmd1.command.RW = &H57
+            MySendCmd1.command.RW = Form1.ComPortConfig.CMD_Write
             MySendCmd1.n = 0
             MySendCmd1.n += _form1.ComPortConfig.SetFingerPrint(MySendCmd1.command)
             MySendCmd1.n += _form1.ComPortConfig.SetVersion(MySendCmd1.command, 1)
@@ -495,7 +495,7 @@ Public Class DeviceControl_c
             MySendCmd.flag = New Byte(8) {}
             MySendCmd.command.Header = Form1.ComPortConfig.CMD_Header
             MySendCmd.command.Type = Form1.ComPortConfig.CMD_statistics
-            MySendCmd.command.RW = &H52
+            MySendCmd.command.RW = Form1.ComPortConfig.CMD_Read
             MySendCmd.n = 0
             MySendCmd.n += _form1.ComPortConfig.SetFingerPrint(MySendCmd.command)
             MySendCmd.n += _form1.ComPortConfig.SetVersion(MySendCmd.command, 1)

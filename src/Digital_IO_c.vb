@@ -87,8 +87,7 @@ Public Class Digital_IO_c
             cmd_return.command.Length = 0
 
             cmd_return.n = 0
-            ' 82 is ASCII 'R'. The write path uses 87, ASCII 'W', with the same command type.
-            cmd_return.command.RW = 82
+            cmd_return.command.RW = Form1.ComPortConfig.CMD_Read
 
             cmd_return.n += 1
 
@@ -327,7 +326,7 @@ Public Class Digital_IO_c
             ' Length is fixed at 150, whatever value n ends at (76 per the spare comments).
             cmd_return.command.Length = 150
 
-            cmd_return.command.RW = 87
+            cmd_return.command.RW = Form1.ComPortConfig.CMD_Write
 
             cmd_return.n = 0
 

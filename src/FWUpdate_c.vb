@@ -92,7 +92,7 @@ Public Class FWUpdate_c
                 ' &H105 = 261 covers Data(0) through Data(260): Data(1..4) hold the block address
                 ' and Data(5..260) hold the 256 file bytes.
                 sendCMD.Length = &H105
-                sendCMD.RW = &H57
+                sendCMD.RW = Form1.ComPortConfig.CMD_Write
                 ' The address goes out big-endian, so fpos = 512 gives Data(1..4) = 0, 0, 2, 0.
                 sendCMD.Data(1) = (fpos >> 24) And &HFF 'address
                 sendCMD.Data(2) = (fpos >> 16) And &HFF
@@ -222,7 +222,7 @@ Public Class FWUpdate_c
                 sendCMD.Type = Form1.ComPortConfig.CMD_FW_Data
                 ' Length 7 covers Data(0..6): the address plus the two request bytes.
                 sendCMD.Length = 7
-                sendCMD.RW = &H52
+                sendCMD.RW = Form1.ComPortConfig.CMD_Read
                 sendCMD.Data(1) = (fpos >> 24) And &HFF 'address
                 sendCMD.Data(2) = (fpos >> 16) And &HFF
                 sendCMD.Data(3) = (fpos >> 8) And &HFF

@@ -93,8 +93,7 @@ Public Class GlobalHWSetting_c
             instance.command.Length = 0
             instance.n = 0
 
-            ' 82 is ASCII "R". The write uses 87, ASCII "W".
-            instance.command.RW = 82 'W or 82 to read configuration from device
+            instance.command.RW = Form1.ComPortConfig.CMD_Read
             instance.n += 1
 
             instance.command.CRC = 0
@@ -362,7 +361,7 @@ Public Class GlobalHWSetting_c
             ' The length is fixed at 40 even when older firmware gets fewer bytes. Unwritten bytes
             ' stay 0 because a new Byte array starts zeroed.
             instance.command.Length = 40
-            instance.command.RW = 87 'W or 82 to read configuration from device
+            instance.command.RW = Form1.ComPortConfig.CMD_Write
             instance.n = 0
 
             ' generate ID string and let comportconfig generate version and CRC

@@ -96,8 +96,7 @@ Public Class IXDETIXLogger_c
 
             result.command.Header = Form1.ComPortConfig.CMD_Header
             result.command.Type = Form1.ComPortConfig.CMD_DWOsettings
-            ' &H57 is ASCII 'W'. Reads of the same command type use &H52 ('R').
-            result.command.RW = &H57
+            result.command.RW = Form1.ComPortConfig.CMD_Write
 
             result.n = 0
 
@@ -336,7 +335,7 @@ Public Class IXDETIXLogger_c
                 result.command.Header = Form1.ComPortConfig.CMD_Header
                 result.command.Type = Form1.ComPortConfig.CMD_IXDETIXTiltStart
                 result.command.Length = 150
-                result.command.RW = &H57
+                result.command.RW = Form1.ComPortConfig.CMD_Write
 
                 result.n = 0
 
@@ -384,7 +383,7 @@ Public Class IXDETIXLogger_c
             result.command.Header = Form1.ComPortConfig.CMD_Header
             result.command.Type = Form1.ComPortConfig.CMD_IXDETIXDriveInStart
             result.command.Length = 150
-            result.command.RW = &H57
+            result.command.RW = Form1.ComPortConfig.CMD_Write
 
             result.n = 0
 
@@ -435,7 +434,7 @@ Public Class IXDETIXLogger_c
                 result.command.Header = Form1.ComPortConfig.CMD_Header
                 result.command.Type = Form1.ComPortConfig.CMD_IXDETIXDriveInStart
                 result.command.Length = 150
-                result.command.RW = &H57
+                result.command.RW = Form1.ComPortConfig.CMD_Write
 
                 result.n = 0
 
@@ -478,7 +477,7 @@ Public Class IXDETIXLogger_c
                 result.command.Header = Form1.ComPortConfig.CMD_Header
                 result.command.Type = Form1.ComPortConfig.CMD_IXDETIXDriveInStart
                 result.command.Length = 150
-                result.command.RW = &H57
+                result.command.RW = Form1.ComPortConfig.CMD_Write
 
                 result.n = 0
 
@@ -524,7 +523,7 @@ Public Class IXDETIXLogger_c
             result.command.Header = Form1.ComPortConfig.CMD_Header
             result.command.Type = Form1.ComPortConfig.CMD_IXDETIXTiltStart
             result.command.Length = 150
-            result.command.RW = &H52 ' READ
+            result.command.RW = Form1.ComPortConfig.CMD_Read ' READ
             result.n = 0
 
             result.command.Data(0) = 0
@@ -565,7 +564,7 @@ Public Class IXDETIXLogger_c
             result.command.Type = Form1.ComPortConfig.CMD_DWOsettings
             result.command.Length = 0
             result.n = 0
-            result.command.RW = &H52 ' READ
+            result.command.RW = Form1.ComPortConfig.CMD_Read ' READ
             result.n += 1
             result.command.CRC = 0
             result.command = Form1.ComPortConfig.SendCommand(result.command)
@@ -1272,7 +1271,7 @@ Public Class IXDETIXLogger_c
         VerifyZdrive.Text = "Verify only"
 
         send2command.Data = New Byte(0) {}
-        send2command.Header = &HAA55
+        send2command.Header = Form1.ComPortConfig.CMD_Header
         send2command.Type = Form1.ComPortConfig.CMD_Reboot
         send2command.Length = 0
         send2command.CRC = 0

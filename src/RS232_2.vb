@@ -57,8 +57,7 @@ Public Class RS232_2
             SentCMDArray.command.Type = SettingsType
             SentCMDArray.command.Length = 0
             SentCMDArray.n = 0
-            ' 82 is ASCII 'R', a read request with no payload.
-            SentCMDArray.command.RW = 82
+            SentCMDArray.command.RW = Form1.ComPortConfig.CMD_Read
             SentCMDArray.n = SentCMDArray.n + 1
             SentCMDArray.command.CRC = 0
 
@@ -240,8 +239,7 @@ Public Class RS232_2
             SentCMDArray.command.Header = Form1.ComPortConfig.CMD_Header
             SentCMDArray.command.Type = SettingsType
             SentCMDArray.command.Length = 40
-            ' 87 is ASCII 'W', a write request.
-            SentCMDArray.command.RW = 87
+            SentCMDArray.command.RW = Form1.ComPortConfig.CMD_Write
             SentCMDArray.n = 0
             SentCMDArray.n += _form1.ComPortConfig.SetFingerPrint(SentCMDArray.command)
             SentCMDArray.n += _form1.ComPortConfig.SetVersion(SentCMDArray.command, 1)

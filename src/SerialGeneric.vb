@@ -50,7 +50,7 @@ Public Class SerialGeneric
             n.command.Length = 0
             n.n = 0
 
-            n.command.RW = 82
+            n.command.RW = Form1.ComPortConfig.CMD_Read
             n.n += 1
             n.command.CRC = 0
 
@@ -360,7 +360,7 @@ Public Class SerialGeneric
             n.command.Header = Form1.ComPortConfig.CMD_Header
             n.command.Type = Form1.ComPortConfig.CMD_SerialGeneric
             n.command.Length = 44
-            n.command.RW = 87
+            n.command.RW = Form1.ComPortConfig.CMD_Write
             n.n = 0
             ' Each helper's return value is added to n.n, which is the running write offset. The
             ' read handler expects the file endpoint of channel 1 at byte 8, so everything written

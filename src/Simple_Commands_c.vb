@@ -18,7 +18,7 @@ Public Class Simple_Commands_c
     Private Sub Echo_Click(sender As Object, e As EventArgs) Handles Echo.Click
         Dim CMD, retCMD As COMPortConfig_c.BinaryCMD_s
         CMD.Data = New Byte(EchoSend.Text.Length + 1 - 1) {}
-        CMD.Header = &HAA55
+        CMD.Header = Form1.ComPortConfig.CMD_Header
         CMD.Type = Form1.ComPortConfig.CMD_Echo
         ' ASCII gives one byte per character, so Length matches the byte count of Data.
         CMD.Length = EchoSend.Text.Length
@@ -84,7 +84,7 @@ Public Class Simple_Commands_c
         Dim CMD, retCMD As COMPortConfig_c.BinaryCMD_s
         Dim enc As New System.Text.ASCIIEncoding()
         CMD.Data = New Byte(1 - 1) {}
-        CMD.Header = &HAA55
+        CMD.Header = Form1.ComPortConfig.CMD_Header
         CMD.Type = Form1.ComPortConfig.CMD_NO_OP
         CMD.Length = 0
         CMD.CRC = 0
@@ -135,7 +135,7 @@ Public Class Simple_Commands_c
         Dim enc1 As New System.Text.ASCIIEncoding()
 
         bCMD.Data = New Byte(33 - 1) {}
-        bCMD.Header = &HAA55
+        bCMD.Header = Form1.ComPortConfig.CMD_Header
         bCMD.Type = Form1.ComPortConfig.CMD_FW_VERSION
 
         ' ASCIIEncoding turns any non-ASCII character into "?", so such passcodes are sent

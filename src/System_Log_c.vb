@@ -81,7 +81,7 @@ Public Class System_Log_c
             Dummy.command.Type = Form1.ComPortConfig.CMD_AviConfSysLog
             Dummy.command.Length = 0
             Dummy.n = 0
-            Dummy.command.RW = 82
+            Dummy.command.RW = Form1.ComPortConfig.CMD_Read
             Dummy.n += 1
             Dummy.command.CRC = 0
             Dummy.command = Form1.ComPortConfig.SendCommand(Dummy.command)
@@ -108,7 +108,7 @@ Public Class System_Log_c
             Dummy.command.Type = Form1.ComPortConfig.CMD_AviConfSysLog
             ' The payload is bytes 0 to 41. The last level, Cloud, goes to offset 40.
             Dummy.command.Length = 42
-            Dummy.command.RW = 87
+            Dummy.command.RW = Form1.ComPortConfig.CMD_Write
             Dummy.n = 0
             Dummy.n += _form1.ComPortConfig.SetFingerPrint(Dummy.command)
             Dummy.n += _form1.ComPortConfig.SetVersion(Dummy.command, 5)

@@ -33,7 +33,7 @@ Public Class TimeAndDate_c
         Dim cmd As New COMPortConfig_c.BinaryCMD_s
 
         ReDim cmd.Data(10)
-        cmd.Header = &HAA55
+        cmd.Header = Form1.ComPortConfig.CMD_Header
         cmd.Type = Form1.ComPortConfig.CMD_SystemTime
         cmd.Length = 10
         cmd.Data(0) = Form1.ComPortConfig.CMD_Read
@@ -66,7 +66,7 @@ Public Class TimeAndDate_c
 
         Dim cmd As New COMPortConfig_c.BinaryCMD_s
         ReDim cmd.Data(20)
-        cmd.Header = &HAA55
+        cmd.Header = Form1.ComPortConfig.CMD_Header
         cmd.Type = Form1.ComPortConfig.CMD_SystemTime
         cmd.Length = 20
         ' The leading space reserves byte 0 for the write code set on the next line. The time text
@@ -112,7 +112,7 @@ Public Class TimeAndDate_c
         cmd.Header = Form1.ComPortConfig.CMD_Header
         cmd.Type = Form1.ComPortConfig.CMD_SystemTimeOpt
         cmd.Length = 52
-        cmd.RW = 87
+        cmd.RW = Form1.ComPortConfig.CMD_Write
 
         Dim index As Integer = 0
 
@@ -253,7 +253,7 @@ Public Class TimeAndDate_c
         Dim encoding As New System.Text.ASCIIEncoding()
 
         ReDim cmd.Data(10)
-        cmd.Header = &HAA55
+        cmd.Header = Form1.ComPortConfig.CMD_Header
         cmd.Type = Form1.ComPortConfig.CMD_SystemTimeOpt
         cmd.Length = 10
         cmd.Data(0) = Form1.ComPortConfig.CMD_Read
@@ -272,7 +272,7 @@ Public Class TimeAndDate_c
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Dim cmd As New COMPortConfig_c.BinaryCMD_s
         ReDim cmd.Data(20)
-        cmd.Header = &HAA55
+        cmd.Header = Form1.ComPortConfig.CMD_Header
         cmd.Type = Form1.ComPortConfig.CMD_SystemTime
         cmd.Length = 20
         cmd.Data = StrToByteArray(" " & PCtime.Text)

@@ -96,8 +96,7 @@ Public Class USBstick
             ret.command.Type = Form1.ComPortConfig.CMD_DataStorage
             ret.command.Length = 0
             ret.n = 0
-            ' 82 is ASCII "R"; the write path uses 87, ASCII "W".
-            ret.command.RW = 82
+            ret.command.RW = Form1.ComPortConfig.CMD_Read
             ret.n = ret.n + 1 ' add number of data bytes
             ret.command.CRC = 0
             ret.command = Form1.ComPortConfig.SendCommand(ret.command)
@@ -277,7 +276,7 @@ Public Class USBstick
             'send command
             ret.command.Header = Form1.ComPortConfig.CMD_Header
             ret.command.Type = Form1.ComPortConfig.CMD_DataStorage
-            ret.command.RW = 87
+            ret.command.RW = Form1.ComPortConfig.CMD_Write
             'write command data
             ret.n = 0
             'First file type
@@ -506,7 +505,7 @@ Public Class USBstick
             ret.command.Type = Form1.ComPortConfig.CMD_USBformat
             ' Length is fixed at 20 here, not taken from ret.n.
             ret.command.Length = 20 'host response
-            ret.command.RW = 87
+            ret.command.RW = Form1.ComPortConfig.CMD_Write
             ret.n = 0
 
             ret.n = ret.n + _form1.ComPortConfig.SetFingerPrint(ret.command)
@@ -543,7 +542,7 @@ Public Class USBstick
             ret.command.Header = Form1.ComPortConfig.CMD_Header
             ret.command.Type = Form1.ComPortConfig.CMD_USBtest
             ret.command.Length = 20 'host response
-            ret.command.RW = 87
+            ret.command.RW = Form1.ComPortConfig.CMD_Write
             ret.n = 0
 
             ret.n = ret.n + _form1.ComPortConfig.SetFingerPrint(ret.command)

@@ -83,8 +83,7 @@ Public Class WiFiSettings_c
             FC.command.Type = Form1.ComPortConfig.CMD_AviConfWifi
             FC.command.Length = 0
             FC.n = 0
-            ' 82 marks a read request; Write_WiFi1_Settings uses 87.
-            FC.command.RW = 82
+            FC.command.RW = Form1.ComPortConfig.CMD_Read
             FC.n += 1
             FC.command.CRC = 0
 
@@ -393,7 +392,7 @@ Public Class WiFiSettings_c
             FC.command.Header = Form1.ComPortConfig.CMD_Header
             FC.command.Type = Form1.ComPortConfig.CMD_AviConfWifi
 
-            FC.command.RW = 87
+            FC.command.RW = Form1.ComPortConfig.CMD_Write
             FC.n = 0
 
             FC.n += _form1.ComPortConfig.SetFingerPrint(FC.command)
@@ -688,7 +687,7 @@ Public Class WiFiSettings_c
         Dim Myconv As System.Text.ASCIIEncoding = New System.Text.ASCIIEncoding()
 
         ReDim CMD.Data(0)
-        CMD.Header = &HAA55
+        CMD.Header = Form1.ComPortConfig.CMD_Header
         CMD.Type = Form1.ComPortConfig.CMD_AviWifiSurvey
         CMD.Length = 0
         CMD.Data(0) = Form1.ComPortConfig.CMD_Read
@@ -1085,7 +1084,7 @@ Public Class WiFiSettings_c
             FC.command.Type = Form1.ComPortConfig.CMD_AviStatusWifi
             FC.command.Length = 0
             FC.n = 0
-            FC.command.RW = 82
+            FC.command.RW = Form1.ComPortConfig.CMD_Read
 
             FC.n += 1
             FC.command.CRC = 0

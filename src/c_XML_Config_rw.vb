@@ -462,7 +462,7 @@ Public Class c_XML_Config_rw
         ' blocks takes at least about 9.5 seconds.
         If (cmd.Status <> COMPortConfig_c.bCMDStatus_e.Failure) Then
             ' This is the same RW byte 87 that write_entry_bin puts into each frame.
-            cmd.RW = 87
+            cmd.RW = Form1.ComPortConfig.CMD_Write
             Form1.ComPortConfig.SendCommand(cmd)
         End If
         System.Threading.Thread.Sleep(500)
