@@ -354,12 +354,6 @@ Public Class COMPortConfig_c
             retCMD.Status = bCMDStatus_e.SendCMDruning
             Return retCMD
         End If
-        If sendCMD.Type = Form1.ComPortConfig.CMD_statistics Then
-
-        Else
-            SendCMDRunning = SendCMDRunning
-
-        End If
         SendCMDRunning = True
 
         If (SerialCOMPort.IsOpen) Then

@@ -97,9 +97,6 @@ Public Class Digital_IO_c
 
         Catch ex As Exception
 
-            Dim ex1 As Exception
-            ex1 = ex
-
         End Try
 
         Return 0
@@ -569,9 +566,6 @@ Public Class Digital_IO_c
 
 
         Catch ex As Exception
-
-            Dim ex1 As Exception
-            ex1 = ex
 
         End Try
 

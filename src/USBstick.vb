@@ -282,11 +282,11 @@ Public Class USBstick
             'First file type
             uint16val = &H1001
             ' BitConverter is little-endian on Windows, so &H1001 goes out as bytes 01 10.
-            Array.ConstrainedCopy(BitConverter.GetBytes(CType(uint16val, UInt16)), 0, ret.command.Data, ret.n, 2)
+            Array.ConstrainedCopy(BitConverter.GetBytes(uint16val), 0, ret.command.Data, ret.n, 2)
             ret.n = ret.n + 2
             'length of entry
             uint16val = 100
-            Array.ConstrainedCopy(BitConverter.GetBytes(CType(uint16val, UInt16)), 0, ret.command.Data, ret.n, 2)
+            Array.ConstrainedCopy(BitConverter.GetBytes(uint16val), 0, ret.command.Data, ret.n, 2)
             ret.n = ret.n + 2
             'version
             ret.command.Data(ret.n) = 1
@@ -325,18 +325,18 @@ Public Class USBstick
 
 
             uint32val = 100000000
-            Array.ConstrainedCopy(BitConverter.GetBytes(CType(uint32val, UInt32)), 0, ret.command.Data, ret.n, 4)
+            Array.ConstrainedCopy(BitConverter.GetBytes(uint32val), 0, ret.command.Data, ret.n, 4)
             ret.n = ret.n + 4
             ' Each block owns a fixed slot of the frame, whatever the one before it used. The
             ' first starts at 0, the second at 104 and the fast-mount block at 208.
             ret.n = 104
             'Second file type
             uint16val = &H1001
-            Array.ConstrainedCopy(BitConverter.GetBytes(CType(uint16val, UInt16)), 0, ret.command.Data, ret.n, 2)
+            Array.ConstrainedCopy(BitConverter.GetBytes(uint16val), 0, ret.command.Data, ret.n, 2)
             ret.n = ret.n + 2
             'length of entry
             uint16val = 100
-            Array.ConstrainedCopy(BitConverter.GetBytes(CType(uint16val, UInt16)), 0, ret.command.Data, ret.n, 2)
+            Array.ConstrainedCopy(BitConverter.GetBytes(uint16val), 0, ret.command.Data, ret.n, 2)
             ret.n = ret.n + 2
             'version
             ret.command.Data(ret.n) = 2
@@ -371,18 +371,18 @@ Public Class USBstick
             ret.command.Data(ret.n) = uint8val
             ret.n = ret.n + 1
             uint32val = 100000000
-            Array.ConstrainedCopy(BitConverter.GetBytes(CType(uint32val, UInt32)), 0, ret.command.Data, ret.n, 4)
+            Array.ConstrainedCopy(BitConverter.GetBytes(uint32val), 0, ret.command.Data, ret.n, 4)
             ret.n = ret.n + 4
 
             'Store FAST mode
             ret.n = 208
             'First file type
             uint16val = &H1002
-            Array.ConstrainedCopy(BitConverter.GetBytes(CType(uint16val, UInt16)), 0, ret.command.Data, ret.n, 2)
+            Array.ConstrainedCopy(BitConverter.GetBytes(uint16val), 0, ret.command.Data, ret.n, 2)
             ret.n = ret.n + 2
             'length of entry
             uint16val = 100
-            Array.ConstrainedCopy(BitConverter.GetBytes(CType(uint16val, UInt16)), 0, ret.command.Data, ret.n, 2)
+            Array.ConstrainedCopy(BitConverter.GetBytes(uint16val), 0, ret.command.Data, ret.n, 2)
             ret.n = ret.n + 2
             'store value
             ret.command.Data(ret.n) = FastMount.Checked
@@ -411,7 +411,7 @@ Public Class USBstick
                 'convert into integer
                 Dim syncms As UInt16 = CType(f64val, UInt16)
                 'copy into command
-                Array.ConstrainedCopy(BitConverter.GetBytes(CType(syncms, UInt16)), 0, ret.command.Data, ret.n, 2)
+                Array.ConstrainedCopy(BitConverter.GetBytes(syncms), 0, ret.command.Data, ret.n, 2)
                 'increment array counter
             Catch ex As Exception
                 TimerGUI.Enabled = False
