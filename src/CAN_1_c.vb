@@ -550,8 +550,6 @@ Public Class CAN_1_c
                     ' Collect time is clamped to 0..10000. Non-numeric text throws, and the inner
                     ' Catch passes it on to the outer Catch, which drops the whole write.
                     ConvShort = CUShort(Math.Min(Math.Max(Convert.ToInt64(intvalue), 0L), 10000L)) 'conv time
-                    If ConvShort > 10000 Then ConvShort = 10000
-                    If ConvShort < 0 Then ConvShort = 0
 
                     ' The version 2 write order is baud, a 16-bit word, stream type, collect time,
                     ' filter 1 mode, filter 2 mode, then the two 32-bit filter values. This is the

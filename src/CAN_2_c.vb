@@ -491,11 +491,9 @@ Public Class CAN_2_c
                     StringConv = StringConv.Replace(",", "")        ' //10.500
                     StringConv = StringConv.Replace(Chr(160), "")   ' // space needs to be removed for conversion
                     StringConv = StringConv.Replace(Chr(32), "")
-                    RMA1 = CUShort(Math.Min(Math.Max(Convert.ToInt64(StringConv), 0L), 10000L))
                     ' Caps the collect time at 10000 ms. For example, "12.000" is read as 12000
                     ' and sent as 10000.
-                    If RMA1 > 10000 Then RMA1 = 10000
-                    If RMA1 < 0 Then RMA1 = 0
+                    RMA1 = CUShort(Math.Min(Math.Max(Convert.ToInt64(StringConv), 0L), 10000L))
                     return_val.n += _form1.ComPortConfig.SetInt16(return_val.command, RMA1, return_val.n)
                 Catch ex As Exception
                     Throw
