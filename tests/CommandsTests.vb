@@ -69,6 +69,8 @@ Public Class CommandsTests
         App.SelectPage("Device Control")
         App.Post(Sub() d.Button2.PerformClick())
         App.AnswerFileDialog(xml)
+        ' The button counts the blocks while they are sent, then shows its caption again.
+        App.WaitUi(Function() d.Button2.Text <> "Restore (XML)")
         App.WaitUi(Function() d.Button2.Text = "Restore (XML)" AndAlso d.Button2.BackColor <> Color.Yellow, 60)
         Assert.Equal("57600", BaudOnDevice())
         App.Open("USB Stick", Function() u.ReadConfig)
