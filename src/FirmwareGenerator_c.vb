@@ -36,17 +36,20 @@ Public Class FirmwareGenerator_c
 
     ''' <summary>
     ''' Writes "avi40up.bin" next to the chosen image: a 4096-byte header, then the image bytes
-    ''' unchanged. All errors are swallowed; the streams are closed after the Try either way.
+    ''' unchanged. An error is shown; the streams are closed after the Try either way. Both
+    ''' buttons stay off while a copy runs, as its DoEvents would let a click reuse the streams.
     ''' </summary>
     Private Sub FWUpload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FWUpload.Click
         Dim Counter As Integer
         Dim Counter2 As Integer
         Dim OneByte As Byte
         Dim UInt As UInteger
+        FWUpload.Enabled = False
+        Button2.Enabled = False
         Try
             Dim FileCrc32 As String = GetCRC32(FWFile.Text)
             'open file
-            InFileStream = New FileStream(FWFile.Text, FileMode.OpenOrCreate, FileAccess.ReadWrite)
+            InFileStream = New FileStream(FWFile.Text, FileMode.Open, FileAccess.Read)
             BinaryReader = New BinaryReader(InFileStream)
             BinaryReader.BaseStream.Seek(0, SeekOrigin.Begin)
             OutFileName = Path.GetDirectoryName(FWFile.Text) + "/avi40up.bin"
@@ -181,13 +184,15 @@ Public Class FirmwareGenerator_c
             End While
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
 
         If BinaryWriter IsNot Nothing Then BinaryWriter.Close()
         If OutFileStream IsNot Nothing Then OutFileStream.Close()
         If BinaryReader IsNot Nothing Then BinaryReader.Close()
         If InFileStream IsNot Nothing Then InFileStream.Close()
+        FWUpload.Enabled = True
+        Button2.Enabled = True
     End Sub
 
     Public Function GetCRC32(ByVal sFileName As String) As String
@@ -255,16 +260,18 @@ Public Class FirmwareGenerator_c
         Dim Counter As Integer
         Dim OneByte As Byte
         Dim UInt As UInteger
+        FWUpload.Enabled = False
+        Button2.Enabled = False
 
         Try
 
 
             'open file
-            InFileStream = New FileStream(BootFile.Text, FileMode.OpenOrCreate, FileAccess.ReadWrite)
+            InFileStream = New FileStream(BootFile.Text, FileMode.Open, FileAccess.Read)
             BinaryReader = New BinaryReader(InFileStream)
             BinaryReader.BaseStream.Seek(0, SeekOrigin.Begin)
 
-            InFileStreamFW = New FileStream(FWFile.Text, FileMode.OpenOrCreate, FileAccess.ReadWrite)
+            InFileStreamFW = New FileStream(FWFile.Text, FileMode.Open, FileAccess.Read)
             BinaryReaderFW = New BinaryReader(InFileStreamFW)
             BinaryReaderFW.BaseStream.Seek(0, SeekOrigin.Begin)
 
@@ -328,6 +335,7 @@ Public Class FirmwareGenerator_c
 
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
 
         If BinaryWriter IsNot Nothing Then BinaryWriter.Close()
@@ -337,6 +345,8 @@ Public Class FirmwareGenerator_c
 
         If BinaryReaderFW IsNot Nothing Then BinaryReaderFW.Close()
         If InFileStreamFW IsNot Nothing Then InFileStreamFW.Close()
+        FWUpload.Enabled = True
+        Button2.Enabled = True
 
     End Sub
 End Class
