@@ -100,6 +100,10 @@ Public Class General_Settings_c
                 SelectedLogger.Text = TreeView1.SelectedNode.Text
                 TreeNodeCode = GlobalFct_GenericDevice
 
+            Case "40_Store_and_Forward"
+                SelectedLogger.Text = TreeView1.SelectedNode.Text
+                TreeNodeCode = GlobalFct_40_Store_and_Forward
+
             Case "40_RS232_Logger_1x"
                 ' TreeNodeCode is not set here, so a following write sends the code of the
                 ' previous selection.
@@ -143,6 +147,10 @@ Public Class General_Settings_c
             Case "40_STR_Log"
                 SelectedLogger.Text = TreeView1.SelectedNode.Text
                 TreeNodeCode = GlobalFct_40_STR_Log
+
+            Case "40_BOSCH_1"
+                SelectedLogger.Text = TreeView1.SelectedNode.Text
+                TreeNodeCode = GlobalFct_40_BOSCH_1
 
             Case "40_AU_HU"
                 SelectedLogger.Text = TreeView1.SelectedNode.Text
