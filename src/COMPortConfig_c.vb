@@ -732,12 +732,12 @@ Public Class COMPortConfig_c
                 End Select
 
             Next
-            ' Cleared only after every command is dispatched. If a handler throws, the list is
-            ' kept and all of it is dispatched again on the next tick.
-            rCMDList.Clear()
         Catch ex As Exception
             Console.Write("Exeption ")
 
+        Finally
+            ' Cleared also when a handler throws, so no command is dispatched a second time.
+            rCMDList.Clear()
         End Try
 
         Return (0)
