@@ -360,10 +360,9 @@ Public Class WiFiSettings_c
     End Function
 
     Private Sub WriteConfig_Click(sender As System.Object, e As System.EventArgs) Handles WriteConfig.Click
-        Write_WiFi1_Settings()
-
-        ' The note asks the user to reboot the device for the written settings to take effect.
-        _form1.Note.Text = "Reboot device to activate changes"
+        ' The note asks the user to reboot the device for the written settings to take effect;
+        ' a write that failed (-1) sent nothing.
+        If Write_WiFi1_Settings() <> -1 Then _form1.Note.Text = "Reboot device to activate changes"
     End Sub
 
     Public Function Write_WiFi1_Settings()
@@ -595,7 +594,7 @@ Public Class WiFiSettings_c
             If WiFiSet1_mode.Text = "Soft AP" Then  'ismode softap? then channels 1..13
                 ' Soft AP channels are kept to 1..13. A value of 0 or below becomes 9, and one
                 ' above 13 becomes 13, e.g. 14 → 13. Non-numeric text makes CInt throw, and the
-                ' outer Catch then ends the write before anything is sent.
+                ' outer Catch then shows the error and ends the write before anything is sent.
                 If CInt(WiFiSet1_Channel.Text) = 0 Then WiFiSet1_Channel.Text = "9"
                 If CInt(WiFiSet1_Channel.Text) > 13 Then WiFiSet1_Channel.Text = "13"
                 If CInt(WiFiSet1_Channel.Text) < 0 Then WiFiSet1_Channel.Text = "9"
@@ -609,7 +608,7 @@ Public Class WiFiSettings_c
 
             FC.n = 177             'data mac
             ' Six hex pairs separated by colons are expected, e.g. "0a" becomes &H0a = 10. Fewer
-            ' parts throw into the outer Catch, and nothing is sent.
+            ' parts throw into the outer Catch, which shows the error, and nothing is sent.
             mac = CustomMAC.Text.Split(":"c)
             FC.command.Data(192) = CInt("&H" + mac(0))
             FC.command.Data(193) = CInt("&H" + mac(1))
@@ -630,6 +629,9 @@ Public Class WiFiSettings_c
             _form1.DRARERIALogger.WriteConfig.BackColor = Color.Yellow
 
         Catch ex As Exception
+            TimerGUI.Enabled = False
+            MessageBox.Show("Write config failed: " & ex.Message, "Write Config", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return -1
         End Try
     End Function
 
