@@ -31,9 +31,11 @@ Public Class IXDETIXLogger_c
             UpdateFW.Enabled = True
             UpdateFW.Text = "Update Firmware"
         End If
-        ' A version of 0 also disables tilt calibration here.
+        ' A version of 0 also disables tilt calibration here; a newer device enables it again.
         If _form1.FW_connected_device <= 2.48 Then
             CalibrationTilt.Enabled = False
+        Else
+            CalibrationTilt.Enabled = True
         End If
         CalibrationDriveIn.BackColor = Color.Transparent
         CalibrationTilt.BackColor = Color.Transparent
