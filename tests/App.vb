@@ -82,6 +82,15 @@ Public Class App
         Return nodes.Cast(Of TreeNode)().SelectMany(Function(n) {n}.Concat(AllNodes(n.Nodes)))
     End Function
 
+    ''' <summary>Writes the device function chosen by its node name on General Settings.</summary>
+    Public Sub SetFunction(name As String)
+        Dim g = Form.GeneralSetting
+        Open("General Settings", Function() g.ReadConfig)
+        Ui(Sub() g.TreeView1.SelectedNode = AllNodes(g.TreeView1.Nodes).First(Function(n) n.Name = name))
+        Ui(Sub() g.WriteConfig.PerformClick())
+        WaitReply(Function() g.WriteConfig)
+    End Sub
+
     ''' <summary>Opens the port from the COM-Port page and waits for the firmware version.</summary>
     Public Sub OpenPort()
         If Ui(Function() Form.ComPortConfig.SerialCOMPort.IsOpen) Then Return

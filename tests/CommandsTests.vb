@@ -146,9 +146,45 @@ Public Class CommandsTests
         Assert.Contains("Type: Main Firmware", App.Ui(Function() u.FWInfo.Text))
         Assert.Equal("3.07", App.Ui(Function() App.Form.Simple_Commands.FWVersionRead.Text))
 
+        ' Tilt calibration needs firmware 2.49 or newer, also after an older one in the session.
+        Dim x = App.Form.IXDETIXLogger
+        Update(Generate(raw, "2", "40"))
+        App.SetFunction("40_IXDETIX_Log")
+        App.Open("IXDETIX R117 Logger", Function() x.ReadConfig)
+        Assert.False(App.Ui(Function() x.CalibrationTilt.Enabled))
+
         ' Back to the stand-in's own version for the other tests.
         Update(Generate(raw, "2", "95"))
         Assert.Equal("2.95", App.Ui(Function() App.Form.Simple_Commands.FWVersionRead.Text))
+        App.Open("IXDETIX R117 Logger", Function() x.ReadConfig)
+        Assert.True(App.Ui(Function() x.CalibrationTilt.Enabled))
+        App.SetFunction("GenericDevice")
+
+        ' A mistyped image or bootloader path is reported, and no file is made for it.
+        Dim g = App.Form.FirmwareGenerator
+        Dim missing As String = Path.Combine(Path.GetDirectoryName(raw), "missing.bin")
+        App.SelectPage("Firmware Generator")
+        App.Ui(Sub() g.FWFile.Text = missing)
+        App.Post(Sub() g.FWUpload.PerformClick())
+        App.AnswerMessageBox("OK")
+        Assert.False(File.Exists(missing))
+        App.Ui(Sub()
+                   g.FWFile.Text = raw
+                   g.BootFile.Text = missing
+               End Sub)
+        App.Post(Sub() g.Button2.PerformClick())
+        App.AnswerMessageBox("OK")
+        Assert.False(File.Exists(missing))
+
+        ' A click on Combine while an image is written waits until the copy is done.
+        Dim big As String = TempFile("big.raw")
+        Dim bigImage As String = Path.Combine(Path.GetDirectoryName(big), "avi40up.bin")
+        File.WriteAllBytes(big, Enumerable.Range(0, 30000).Select(Function(i) CByte(i Mod 251)).ToArray())
+        App.Ui(Sub() g.FWFile.Text = big)
+        App.Post(Sub() g.FWUpload.PerformClick())
+        App.Post(Sub() g.Button2.PerformClick())
+        App.WaitUi(Function() g.FWUpload.Enabled AndAlso File.Exists(bigImage))
+        Assert.Equal(File.ReadAllBytes(big), File.ReadAllBytes(bigImage).Skip(4096).ToArray())
         ' An upload stops the statistics polling for the rest of the session: start anew.
         Restart()
     End Sub

@@ -30,14 +30,6 @@ Public Class DataProcessingTests
         Assert.Equal(chosen, App.Ui(Function() boxes.Select(Function(b) b().Text).ToList()))
     End Sub
 
-    Private Sub SetFunction(name As String)
-        Dim g = App.Form.GeneralSetting
-        App.Open("General Settings", Function() g.ReadConfig)
-        App.Ui(Sub() g.TreeView1.SelectedNode = App.AllNodes(g.TreeView1.Nodes).First(Function(n) n.Name = name))
-        App.Ui(Sub() g.WriteConfig.PerformClick())
-        App.WaitReply(Function() g.WriteConfig)
-    End Sub
-
     <Fact>
     Public Sub SerialDataGenericRoundTripsEndpointsAndFormats()
         Dim s = App.Form.SerialGeneric
@@ -69,7 +61,7 @@ Public Class DataProcessingTests
     <Fact>
     Public Sub AnalogDataGenericRoundTripsAndCalibrates()
         ' The calibration buttons are there for the IXDETIX logger function.
-        SetFunction("40_IXDETIX_Log")
+        App.SetFunction("40_IXDETIX_Log")
         Dim a = App.Form.AnalogGeneric
         App.Open("Analog data (generic)", Function() a.ReadConfig)
         RoundTrip(Function() a.ReadConfig, Function() a.WriteConfig, Function() a.FileEndpoint, Function() a.StorageFormat)
@@ -98,12 +90,12 @@ Public Class DataProcessingTests
         App.Ui(Sub() a.Slope.Text = "")
         App.Ui(Sub() a.ReadConfig.PerformClick())
         App.WaitUi(Function() a.Slope.Text = "1000")
-        SetFunction("GenericDevice")
+        App.SetFunction("GenericDevice")
     End Sub
 
     <Fact>
     Public Sub IxdetixLoggerRoundTripsAndRunsItsCalibrations()
-        SetFunction("40_IXDETIX_Log")
+        App.SetFunction("40_IXDETIX_Log")
         Dim x = App.Form.IXDETIXLogger
         App.Open("IXDETIX R117 Logger", Function() x.ReadConfig)
         App.Ui(Sub()
@@ -135,12 +127,12 @@ Public Class DataProcessingTests
         Assert.True(App.Ui(Function() App.Form.IXDETIXHelp.Visible))
         App.Ui(Sub() x.Help.PerformClick())
         Assert.Equal("System News >>", App.Ui(Function() App.Form.Button1.Text))
-        SetFunction("GenericDevice")
+        App.SetFunction("GenericDevice")
     End Sub
 
     <Fact>
     Public Sub DrareriaLoggerRoundTripsThroughTheLoggerBlock()
-        SetFunction("40_DRARERIA_Log")
+        App.SetFunction("40_DRARERIA_Log")
         Dim d = App.Form.DRARERIALogger
         App.SelectPage("DRARERIA Logger")
         App.WaitReply(Function() App.Form.IXDETIXLogger.ReadConfig)
@@ -154,6 +146,6 @@ Public Class DataProcessingTests
                    d.ReadConfig.PerformClick()
                End Sub)
         App.WaitUi(Function() d.TextNotes.Text.StartsWith("north route"))
-        SetFunction("GenericDevice")
+        App.SetFunction("GenericDevice")
     End Sub
 End Class

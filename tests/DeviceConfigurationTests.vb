@@ -34,6 +34,14 @@ Public Class DeviceConfigurationTests
         SelectFunction("GenericDevice")
         App.Press(Function() g.WriteConfig)
         Assert.DoesNotContain("IXDETIX R117 Logger", Pages())
+
+        SelectFunction("40_BOSCH_1")
+        App.Press(Function() g.WriteConfig)
+        App.Ui(Sub() g.SelectedLogger.Text = "")
+        App.Press(Function() g.ReadConfig)
+        Assert.Equal("4.0 BOSCH 1", App.Ui(Function() g.SelectedLogger.Text))
+        SelectFunction("GenericDevice")
+        App.Press(Function() g.WriteConfig)
     End Sub
 
     <Fact>
@@ -95,6 +103,18 @@ Public Class DeviceConfigurationTests
             App.Press(Function() w.ReadConfig)
             Assert.Equal("field-net", App.Ui(Function() w.WiFiSet1_SSID.Text.Trim()))
         Next
+
+        ' A channel that is not a number is reported; no reboot is asked for and the link status
+        ' goes on.
+        App.Ui(Sub()
+                   App.Form.Note.Text = ""
+                   w.WiFiSet1_Channel.Text = "six"
+               End Sub)
+        App.Post(Sub() w.WriteConfig.PerformClick())
+        App.AnswerMessageBox("OK")
+        Assert.Equal("", App.Ui(Function() App.Form.Note.Text))
+        App.Ui(Sub() w.LinkUpDown.Text = "")
+        App.WaitUi(Function() w.LinkUpDown.Text = "Connected")
     End Sub
 
     <Fact>
